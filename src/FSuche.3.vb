@@ -1,0 +1,340 @@
+Imports System.IO
+
+Partial Public Class FSuche
+    Inherits System.Windows.Forms.Form
+
+
+    Private Sub bnSuchen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnSuchen.Click
+
+        Dim rd As SqlServerCe.SqlCeDataReader
+
+        Dim nTreffer As Integer = 0
+        bnBearbeiten.Enabled = False
+
+        'Suchen Personen
+        Bf.CommandText = "Select * from Person"
+        rd = Bf.ExecuteReader
+        AllePersonen = New SortedDictionary(Of String, Person)
+        While rd.Read
+            Dim Pers As New Person
+            With Pers
+                .PKey = rd.GetValue(0)
+                .Name = rd.GetValue(1)
+                .PNr = rd.GetValue(2)
+                .Partner = rd.GetValue(3)
+            End With
+            ' Add throws on a duplicate key, so a repeated PKey stops the search.
+            AllePersonen.Add(Pers.PKey, Pers)
+        End While
+
+        'Suchen Personen-Nummern -----------------
+        AlleNummern = New SortedDictionary(Of String, Nummer)
+        Bf.CommandText = "Select * from Nummern"
+        rd = Bf.ExecuteReader
+        While rd.Read
+            Dim PNr As New Nummer
+            With PNr
+                .NKey = rd.GetValue(0)
+                .Nummer = rd.GetValue(1)
+                .Art = rd.GetValue(2)
+                .Partner = rd.GetValue(3)
+            End With
+            AlleNummern.Add(PNr.NKey, PNr)
+        End While
+        'Suchen Personen-Nummern
+
+        'Suchen Dokument-Art ----------------
+        Bf.CommandText = "Select * from DokArt"
+        rd = Bf.ExecuteReader
+        AlleDokArt = New SortedDictionary(Of String, DokArt)
+        While rd.Read
+            Dim da As New DokArt
+            With da
+                .DKey = rd.GetValue(0)
+                .Gruppe = rd.GetValue(1)
+                .Nr = rd.GetValue(2)
+                .Bez = rd.GetValue(3)
+            End With
+            AlleDokArt.Add(da.DKey, da)
+        End While
+
+        ' The key is group plus number run together, the same way the rows' columns 14 and 15 are
+        ' joined below.
+        If AlleDokArt.ContainsKey(tbDokArtG.Text + tbDokArtNr.Text) Then
+            tbDokArtBez.Text = AlleDokArt(tbDokArtG.Text + tbDokArtNr.Text).Bez
+        End If
+
+        'Suchen Dokument-Art
+
+        ' Index-Datenbank durchsuchen, Dokumente in Listview eintragen ****
+
+        bnDossier.ForeColor = Color.Black
+        FVorschau.WebBrowser1.Navigate("about:blank")
+        ' Clear also removes the columns, so they are built again for each search without
+        ' duplicates.
+        lv.Clear()
+
+        lv.FullRowSelect = True
+        lv.Columns.Add("Dokument", 200)
+        lv.Columns.Add("Partner", 100)
+        lv.Columns.Add("Datum", 80)
+        ' These optional columns must stay in the same order as the optional subitems added for
+        ' each hit, or values land under the wrong header.
+        If cbDatumEing.Checked Then lv.Columns.Add("Eingangsdatum", 70)
+        If cbDatumZlg.Checked Then lv.Columns.Add("Zahlungsdatum", 70)
+        If cbDatumErl.Checked Then lv.Columns.Add("Erledigt am", 70)
+        If cbNrKD.Checked Then lv.Columns.Add("Kunden-Nr", 80)
+        If cbLF.Checked Then lv.Columns.Add("Nr bei Lieferanten", 80)
+        If cbBankkonto.Checked Then lv.Columns.Add("Bankkonto", 100)
+        If cbVersPol.Checked Then lv.Columns.Add("Versicherungspolice", 100)
+        If cbBeleg.Checked Then lv.Columns.Add("Beleg-Nr", 80)
+        If cbRG.Checked Then lv.Columns.Add("RG-Nr", 80)
+        If tbzuSuch.Text <> "" Then lv.Columns.Add("freier Zusatztext", 100)
+        lv.Columns.Add("DokumentName", 300)
+        ' The position of "DokumentName" depends on how many optional columns were added before
+        ' it.
+        SpalteDok = lv.Columns.Count - 1
+        lv.Columns.Add("Person", 150)
+        lv.Columns.Add("Personen-Nr", 80)
+        lv.View = View.Details
+
+        Dim nNr As Integer = 0
+        Bf.CommandText = "Select * from Idx"
+        rd = Bf.ExecuteReader
+
+        While rd.Read
+            Dim bWert As Boolean = False
+            Dim bWert1 As Boolean = False
+            Dim bWert2 As Boolean = False
+            Dim bWert3 As Boolean = False
+            Dim bWert4 As Boolean = False
+            Dim bWert5 As Boolean = False
+            Dim bWert6 As Boolean = False
+
+            'Suche nach Partner
+            Dim pa As String = rd.GetValue(1) & " " & rd.GetValue(2) & " " & rd.GetValue(7)
+            If cbPartner.Text = "" Then bWert = True
+            If cbPartner.Text <> "" And Left(UCase(pa), Len(cbPartner.Text)) = UCase(cbPartner.Text) Then
+                bWert = True
+            End If
+            'Suche "*Text"
+            If Left(cbPartner.Text, 1) = "*" And Right(cbPartner.Text, 1) = "*" Then
+                Dim pStr As String = Mid(cbPartner.Text, 2, Len(cbPartner.Text) - 2)
+                If InStr(UCase(pa), UCase(pStr)) > 0 Then
+                    bWert = True
+                End If
+            End If
+
+            If tbPerson.Text = "" Then bWert1 = True
+            ' Person names are matched by prefix, ignoring case.
+            If tbPerson.Text <> "" And UCase(Left(rd.GetValue(12), Len(tbPerson.Text))) = UCase(tbPerson.Text) Then
+                bWert1 = True
+            End If
+
+            ' With no number box checked, every row passes. Checked boxes are combined with OR.
+            ' With an empty number field, a checked box only needs its column to be non-empty.
+            ' Number prefixes are compared with their case intact.
+            If Not cbNrAlle.Checked And Not cbPersonNr.Checked And Not cbBankkonto.Checked And Not cbNrKD.Checked And Not cbLF.Checked And Not cbVersPol.Checked And Not cbBeleg.Checked And Not cbRG.Checked Then bWert2 = True
+            If cbBankkonto.Checked Then
+                If tbNr.Text = "" And rd.GetValue(10) <> "" Then bWert2 = True
+                If tbNr.Text <> "" And Left(rd.GetValue(10), Len(tbNr.Text)) = tbNr.Text Then
+                    bWert2 = True
+                End If
+            End If
+            If cbPersonNr.Checked Then
+                If tbNr.Text = "" And rd.GetValue(13) <> "" Then bWert2 = True
+                If tbNr.Text <> "" And Left(rd.GetValue(13), Len(tbNr.Text)) = tbNr.Text Then
+                    bWert2 = True
+                End If
+            End If
+            If cbNrKD.Checked Then
+                If tbNr.Text = "" And rd.GetValue(8) <> "" Then bWert2 = True
+                If tbNr.Text <> "" And Left(rd.GetValue(8), Len(tbNr.Text)) = tbNr.Text Then
+                    bWert2 = True
+                End If
+            End If
+            If cbLF.Checked Then
+                If tbNr.Text = "" And rd.GetValue(9) <> "" Then bWert2 = True
+                If tbNr.Text <> "" And Left(rd.GetValue(9), Len(tbNr.Text)) = tbNr.Text Then
+                    bWert2 = True
+                End If
+            End If
+            If cbVersPol.Checked Then
+                If tbNr.Text = "" And rd.GetValue(11) <> "" Then bWert2 = True
+                If tbNr.Text <> "" And Left(rd.GetValue(11), Len(tbNr.Text)) = tbNr.Text Then
+                    bWert2 = True
+                End If
+            End If
+            If cbBeleg.Checked Then
+                If tbNr.Text = "" And rd.GetValue(16) <> "" Then bWert2 = True
+                If tbNr.Text <> "" And Left(rd.GetValue(16), Len(tbNr.Text)) = tbNr.Text Then
+                    bWert2 = True
+                End If
+            End If
+            If cbRG.Checked Then
+                If tbNr.Text = "" And rd.GetValue(17) <> "" Then bWert2 = True
+                If tbNr.Text <> "" And Left(rd.GetValue(17), Len(tbNr.Text)) = tbNr.Text Then
+                    bWert2 = True
+                End If
+            End If
+
+            ' With no date box checked, the date filter passes every row.
+            If Not cbDatumAlle.Checked And Not cbDatumDok.Checked And Not cbDatumEing.Checked And Not cbDatumErl.Checked And Not cbDatumZlg.Checked Then bWert3 = True
+            Dim datv As String = "99991231"
+            Dim datm As String = ""
+            ' Turns a date typed as dd.mm.yyyy into yyyymmdd so that plain string comparison
+            ' follows the calendar, e.g. "05.03.2021" becomes "20210305". An empty "from" field
+            ' leaves datm as "", which sorts before every date, so there is no lower bound.
+            If tbDatumvom.Text <> "" Then datm = Right(tbDatumvom.Text, 4) & Mid(tbDatumvom.Text, 4, 2) & Left(tbDatumvom.Text, 2)
+            ' Without an upper date, "99991231" is the bound, which every converted date sorts at
+            ' or below.
+            If tbDatumbis.Text <> "" Then datv = Right(tbDatumbis.Text, 4) & Mid(tbDatumbis.Text, 4, 2) & Left(tbDatumbis.Text, 2)
+            Dim ddd1 As String
+            If cbDatumDok.Checked Then
+                ' Each checked date column is tested on its own and any one inside the range lets
+                ' the row pass. Index dates are converted the same way as the input fields.
+                ddd1 = Right(rd.GetValue(18), 4) & Mid(rd.GetValue(18), 4, 2) & Left(rd.GetValue(18), 2)
+                If datm <= ddd1 And datv >= ddd1 Then bWert3 = True
+            End If
+            If cbDatumEing.Checked Then
+                ddd1 = Right(rd.GetValue(19), 4) & Mid(rd.GetValue(19), 4, 2) & Left(rd.GetValue(19), 2)
+                If datm <= ddd1 And datv >= ddd1 Then bWert3 = True
+            End If
+            If cbDatumZlg.Checked Then
+                ddd1 = Right(rd.GetValue(20), 4) & Mid(rd.GetValue(20), 4, 2) & Left(rd.GetValue(20), 2)
+                If datm <= ddd1 And datv >= ddd1 Then bWert3 = True
+            End If
+            If cbDatumErl.Checked Then
+                ddd1 = Right(rd.GetValue(21), 4) & Mid(rd.GetValue(21), 4, 2) & Left(rd.GetValue(21), 2)
+                If datm <= ddd1 And datv >= ddd1 Then bWert3 = True
+            End If
+
+            'Path,Name
+            Dim pad As String = ""
+            Dim dna As String = ""
+            If cbDokPfad.Text = "" And tbDokName.Text = "" Then bWert4 = True
+            ' Path and file name are read only when a path or name filter is set.
+            If Not bWert4 Then
+                pad = Path.GetDirectoryName(rd.GetValue(0))
+                dna = UCase(Path.GetFileName(rd.GetValue(0)))
+            End If
+            ' The path prefix is compared with its case intact; the file name is compared in upper
+            ' case.
+            If cbDokPfad.Text <> "" And Left(pad, Len(cbDokPfad.Text)) = cbDokPfad.Text Then
+                If tbDokName.Text = "" Then bWert4 = True
+                If tbDokName.Text <> "" Then
+                    If Right(tbDokName.Text, 1) = "*" Then
+                        ' A name ending in "*" keeps every file name that sorts at or after the
+                        ' prefix, not only names starting with it. "B*" keeps "BRIEF.PDF" and also
+                        ' "ZETTEL.PDF".
+                        If dna >= Left(UCase(tbDokName.Text), Len(tbDokName.Text) - 1) Then bWert4 = True
+                    Else
+                        If Left(dna, Len(tbDokName.Text)) = UCase(tbDokName.Text) Then bWert4 = True
+                    End If
+                End If
+            End If
+            If cbDokPfad.Text = "" And tbDokName.Text <> "" Then
+                If Right(tbDokName.Text, 1) = "*" Then
+                    If dna >= Left(UCase(tbDokName.Text), Len(tbDokName.Text) - 1) Then bWert4 = True
+                Else
+                    If Left(dna, Len(tbDokName.Text)) = UCase(tbDokName.Text) Then bWert4 = True
+                End If
+            End If
+
+            'Dok.Art
+            If tbDokArtG.Text = "" And tbDokArtNr.Text = "" And tbDokArtBez.Text = "" Then bWert5 = True
+            If tbDokArtG.Text <> "" And tbDokArtNr.Text = "" And Left(rd.GetValue(14), Len(tbDokArtG.Text)) = tbDokArtG.Text Then bWert5 = True
+            If tbDokArtG.Text <> "" And tbDokArtNr.Text <> "" Then
+                If rd.GetValue(14) = tbDokArtG.Text And rd.GetValue(15) = tbDokArtNr.Text Then bWert5 = True
+            End If
+            ' The description is searched only when group and number are both empty.
+            If tbDokArtG.Text = "" And tbDokArtNr.Text = "" And tbDokArtBez.Text <> "" Then
+                If AlleDokArt.ContainsKey(rd.GetValue(14) & rd.GetValue(15)) = True Then
+                    Dim d As String = AlleDokArt(rd.GetValue(14) & rd.GetValue(15)).Bez
+                    If Left(d, Len(tbDokArtBez.Text)) = tbDokArtBez.Text Then bWert5 = True
+                End If
+            End If
+
+            'ZusatzText
+            Dim sTxt As String = ""
+            If tbzuSuch.Text = "" Then bWert6 = True
+            ' When several text columns match, the last one (23 to 27) is the text shown in the
+            ' list.
+            If tbzuSuch.Text <> "" And UCase(rd.GetValue(23)).Contains(UCase(tbzuSuch.Text)) Then
+                bWert6 = True
+                sTxt = rd.GetValue(23)
+            End If
+            If tbzuSuch.Text <> "" And UCase(rd.GetValue(24)).Contains(UCase(tbzuSuch.Text)) Then
+                bWert6 = True
+                sTxt = rd.GetValue(24)
+            End If
+            If tbzuSuch.Text <> "" And UCase(rd.GetValue(25)).Contains(UCase(tbzuSuch.Text)) Then
+                bWert6 = True
+                sTxt = rd.GetValue(25)
+            End If
+            If tbzuSuch.Text <> "" And UCase(rd.GetValue(26)).Contains(UCase(tbzuSuch.Text)) Then
+                bWert6 = True
+                sTxt = rd.GetValue(26)
+            End If
+            If tbzuSuch.Text <> "" And UCase(rd.GetValue(27)).Contains(UCase(tbzuSuch.Text)) Then
+                bWert6 = True
+                sTxt = rd.GetValue(27)
+            End If
+
+            ' Unbezahlt
+            Dim bId28 As Boolean = False
+            If cbUnbez.Checked = False Then bId28 = True
+            ' With "unpaid" checked, only rows whose column 28 is True pass.
+            If cbUnbez.Checked = True And rd.GetValue(28) = True Then bId28 = True
+
+            nNr = nNr + 1
+
+            ' Without a licence, once 20 hits are listed the partner result is forced to False, so
+            ' no further row is added.
+            If Not wLicOK And nTreffer >= 20 Then bWert = False
+
+            If bWert And bWert2 And bWert3 And bWert1 And bWert4 And bWert5 And bWert6 And bId28 Then
+                nTreffer = nTreffer + 1
+                Dim sDokArt As String = ""
+                If AlleDokArt.ContainsKey(rd.GetValue(14) & rd.GetValue(15)) = True Then
+                    sDokArt = AlleDokArt(rd.GetValue(14) & rd.GetValue(15)).Bez
+                End If
+
+                Dim lv1 As ListViewItem = lv.Items.Add(sDokArt)
+
+                lv1.SubItems.Add(rd.GetValue(1) & " " & rd.GetValue(2) & " " & rd.GetValue(7))
+                lv1.SubItems.Add(rd.GetValue(18))
+                If cbDatumEing.Checked Then lv1.SubItems.Add(rd.GetValue(19))
+                If cbDatumZlg.Checked Then lv1.SubItems.Add(rd.GetValue(20))
+                If cbDatumErl.Checked Then lv1.SubItems.Add(rd.GetValue(21))
+                If cbNrKD.Checked Then lv1.SubItems.Add(rd.GetValue(8))
+                If cbLF.Checked Then lv1.SubItems.Add(rd.GetValue(9))
+                If cbBankkonto.Checked Then lv1.SubItems.Add(rd.GetValue(10))
+                If cbVersPol.Checked Then lv1.SubItems.Add(rd.GetValue(11))
+                If cbBeleg.Checked Then lv1.SubItems.Add(rd.GetValue(16))
+                If cbRG.Checked Then lv1.SubItems.Add(rd.GetValue(17))
+                If tbzuSuch.Text <> "" Then lv1.SubItems.Add(sTxt)
+                lv1.SubItems.Add(rd.GetValue(0))
+                lv1.SubItems.Add(rd.GetValue(12))
+                lv1.SubItems.Add(rd.GetValue(13))
+
+
+            End If
+            ' The message shows as soon as the 20th hit has been added, even if no further row
+            ' would match.
+            If Not wLicOK And nTreffer >= 20 Then
+                MsgBox("Lizenz ungültig oder abgelaufen." & vbCrLf & vbCrLf & "Mit einer korrekten Lizenz werden mehr als 20 Dokumente angezeigt!")
+                ' Leaving through l1 skips the hit count below, so rtbIndex keeps its previous
+                ' text.
+                GoTo l1
+            End If
+        End While
+
+
+        rtbIndex.Text = lv.Items.Count & " Treffer"
+
+l1:
+
+    End Sub
+
+End Class
