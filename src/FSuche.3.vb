@@ -19,7 +19,7 @@ Partial Public Class FSuche
             Dim Pers As New Person
             With Pers
                 .PKey = rd.GetValue(0)
-                .Name = rd.GetValue(1)
+                .Person = rd.GetValue(1)
                 .PNr = rd.GetValue(2)
                 .Partner = rd.GetValue(3)
             End With
@@ -114,11 +114,11 @@ Partial Public Class FSuche
             'Suche nach Partner
             Dim pa As String = rd.GetValue(1) & " " & rd.GetValue(2) & " " & rd.GetValue(7)
             If cbPartner.Text = "" Then bWert = True
-            If cbPartner.Text <> "" And Left(UCase(pa), Len(cbPartner.Text)) = UCase(cbPartner.Text) Then
+            If cbPartner.Text <> "" And Strings.Left(UCase(pa), Len(cbPartner.Text)) = UCase(cbPartner.Text) Then
                 bWert = True
             End If
             'Suche "*Text"
-            If Left(cbPartner.Text, 1) = "*" And Right(cbPartner.Text, 1) = "*" Then
+            If Strings.Left(cbPartner.Text, 1) = "*" And Strings.Right(cbPartner.Text, 1) = "*" Then
                 Dim pStr As String = Mid(cbPartner.Text, 2, Len(cbPartner.Text) - 2)
                 If InStr(UCase(pa), UCase(pStr)) > 0 Then
                     bWert = True
@@ -127,7 +127,7 @@ Partial Public Class FSuche
 
             If tbPerson.Text = "" Then bWert1 = True
             ' Person names are matched by prefix, ignoring case.
-            If tbPerson.Text <> "" And UCase(Left(rd.GetValue(12), Len(tbPerson.Text))) = UCase(tbPerson.Text) Then
+            If tbPerson.Text <> "" And UCase(Strings.Left(rd.GetValue(12), Len(tbPerson.Text))) = UCase(tbPerson.Text) Then
                 bWert1 = True
             End If
 
@@ -137,43 +137,43 @@ Partial Public Class FSuche
             If Not cbNrAlle.Checked And Not cbPersonNr.Checked And Not cbBankkonto.Checked And Not cbNrKD.Checked And Not cbLF.Checked And Not cbVersPol.Checked And Not cbBeleg.Checked And Not cbRG.Checked Then bWert2 = True
             If cbBankkonto.Checked Then
                 If tbNr.Text = "" And rd.GetValue(10) <> "" Then bWert2 = True
-                If tbNr.Text <> "" And Left(rd.GetValue(10), Len(tbNr.Text)) = tbNr.Text Then
+                If tbNr.Text <> "" And Strings.Left(rd.GetValue(10), Len(tbNr.Text)) = tbNr.Text Then
                     bWert2 = True
                 End If
             End If
             If cbPersonNr.Checked Then
                 If tbNr.Text = "" And rd.GetValue(13) <> "" Then bWert2 = True
-                If tbNr.Text <> "" And Left(rd.GetValue(13), Len(tbNr.Text)) = tbNr.Text Then
+                If tbNr.Text <> "" And Strings.Left(rd.GetValue(13), Len(tbNr.Text)) = tbNr.Text Then
                     bWert2 = True
                 End If
             End If
             If cbNrKD.Checked Then
                 If tbNr.Text = "" And rd.GetValue(8) <> "" Then bWert2 = True
-                If tbNr.Text <> "" And Left(rd.GetValue(8), Len(tbNr.Text)) = tbNr.Text Then
+                If tbNr.Text <> "" And Strings.Left(rd.GetValue(8), Len(tbNr.Text)) = tbNr.Text Then
                     bWert2 = True
                 End If
             End If
             If cbLF.Checked Then
                 If tbNr.Text = "" And rd.GetValue(9) <> "" Then bWert2 = True
-                If tbNr.Text <> "" And Left(rd.GetValue(9), Len(tbNr.Text)) = tbNr.Text Then
+                If tbNr.Text <> "" And Strings.Left(rd.GetValue(9), Len(tbNr.Text)) = tbNr.Text Then
                     bWert2 = True
                 End If
             End If
             If cbVersPol.Checked Then
                 If tbNr.Text = "" And rd.GetValue(11) <> "" Then bWert2 = True
-                If tbNr.Text <> "" And Left(rd.GetValue(11), Len(tbNr.Text)) = tbNr.Text Then
+                If tbNr.Text <> "" And Strings.Left(rd.GetValue(11), Len(tbNr.Text)) = tbNr.Text Then
                     bWert2 = True
                 End If
             End If
             If cbBeleg.Checked Then
                 If tbNr.Text = "" And rd.GetValue(16) <> "" Then bWert2 = True
-                If tbNr.Text <> "" And Left(rd.GetValue(16), Len(tbNr.Text)) = tbNr.Text Then
+                If tbNr.Text <> "" And Strings.Left(rd.GetValue(16), Len(tbNr.Text)) = tbNr.Text Then
                     bWert2 = True
                 End If
             End If
             If cbRG.Checked Then
                 If tbNr.Text = "" And rd.GetValue(17) <> "" Then bWert2 = True
-                If tbNr.Text <> "" And Left(rd.GetValue(17), Len(tbNr.Text)) = tbNr.Text Then
+                If tbNr.Text <> "" And Strings.Left(rd.GetValue(17), Len(tbNr.Text)) = tbNr.Text Then
                     bWert2 = True
                 End If
             End If
@@ -185,27 +185,27 @@ Partial Public Class FSuche
             ' Turns a date typed as dd.mm.yyyy into yyyymmdd so that plain string comparison
             ' follows the calendar, e.g. "05.03.2021" becomes "20210305". An empty "from" field
             ' leaves datm as "", which sorts before every date, so there is no lower bound.
-            If tbDatumvom.Text <> "" Then datm = Right(tbDatumvom.Text, 4) & Mid(tbDatumvom.Text, 4, 2) & Left(tbDatumvom.Text, 2)
+            If tbDatumvom.Text <> "" Then datm = Strings.Right(tbDatumvom.Text, 4) & Mid(tbDatumvom.Text, 4, 2) & Strings.Left(tbDatumvom.Text, 2)
             ' Without an upper date, "99991231" is the bound, which every converted date sorts at
             ' or below.
-            If tbDatumbis.Text <> "" Then datv = Right(tbDatumbis.Text, 4) & Mid(tbDatumbis.Text, 4, 2) & Left(tbDatumbis.Text, 2)
+            If tbDatumbis.Text <> "" Then datv = Strings.Right(tbDatumbis.Text, 4) & Mid(tbDatumbis.Text, 4, 2) & Strings.Left(tbDatumbis.Text, 2)
             Dim ddd1 As String
             If cbDatumDok.Checked Then
                 ' Each checked date column is tested on its own and any one inside the range lets
                 ' the row pass. Index dates are converted the same way as the input fields.
-                ddd1 = Right(rd.GetValue(18), 4) & Mid(rd.GetValue(18), 4, 2) & Left(rd.GetValue(18), 2)
+                ddd1 = Strings.Right(rd.GetValue(18), 4) & Mid(rd.GetValue(18), 4, 2) & Strings.Left(rd.GetValue(18), 2)
                 If datm <= ddd1 And datv >= ddd1 Then bWert3 = True
             End If
             If cbDatumEing.Checked Then
-                ddd1 = Right(rd.GetValue(19), 4) & Mid(rd.GetValue(19), 4, 2) & Left(rd.GetValue(19), 2)
+                ddd1 = Strings.Right(rd.GetValue(19), 4) & Mid(rd.GetValue(19), 4, 2) & Strings.Left(rd.GetValue(19), 2)
                 If datm <= ddd1 And datv >= ddd1 Then bWert3 = True
             End If
             If cbDatumZlg.Checked Then
-                ddd1 = Right(rd.GetValue(20), 4) & Mid(rd.GetValue(20), 4, 2) & Left(rd.GetValue(20), 2)
+                ddd1 = Strings.Right(rd.GetValue(20), 4) & Mid(rd.GetValue(20), 4, 2) & Strings.Left(rd.GetValue(20), 2)
                 If datm <= ddd1 And datv >= ddd1 Then bWert3 = True
             End If
             If cbDatumErl.Checked Then
-                ddd1 = Right(rd.GetValue(21), 4) & Mid(rd.GetValue(21), 4, 2) & Left(rd.GetValue(21), 2)
+                ddd1 = Strings.Right(rd.GetValue(21), 4) & Mid(rd.GetValue(21), 4, 2) & Strings.Left(rd.GetValue(21), 2)
                 If datm <= ddd1 And datv >= ddd1 Then bWert3 = True
             End If
 
@@ -220,30 +220,30 @@ Partial Public Class FSuche
             End If
             ' The path prefix is compared with its case intact; the file name is compared in upper
             ' case.
-            If cbDokPfad.Text <> "" And Left(pad, Len(cbDokPfad.Text)) = cbDokPfad.Text Then
+            If cbDokPfad.Text <> "" And Strings.Left(pad, Len(cbDokPfad.Text)) = cbDokPfad.Text Then
                 If tbDokName.Text = "" Then bWert4 = True
                 If tbDokName.Text <> "" Then
-                    If Right(tbDokName.Text, 1) = "*" Then
+                    If Strings.Right(tbDokName.Text, 1) = "*" Then
                         ' A name ending in "*" keeps every file name that sorts at or after the
                         ' prefix, not only names starting with it. "B*" keeps "BRIEF.PDF" and also
                         ' "ZETTEL.PDF".
-                        If dna >= Left(UCase(tbDokName.Text), Len(tbDokName.Text) - 1) Then bWert4 = True
+                        If dna >= Strings.Left(UCase(tbDokName.Text), Len(tbDokName.Text) - 1) Then bWert4 = True
                     Else
-                        If Left(dna, Len(tbDokName.Text)) = UCase(tbDokName.Text) Then bWert4 = True
+                        If Strings.Left(dna, Len(tbDokName.Text)) = UCase(tbDokName.Text) Then bWert4 = True
                     End If
                 End If
             End If
             If cbDokPfad.Text = "" And tbDokName.Text <> "" Then
-                If Right(tbDokName.Text, 1) = "*" Then
-                    If dna >= Left(UCase(tbDokName.Text), Len(tbDokName.Text) - 1) Then bWert4 = True
+                If Strings.Right(tbDokName.Text, 1) = "*" Then
+                    If dna >= Strings.Left(UCase(tbDokName.Text), Len(tbDokName.Text) - 1) Then bWert4 = True
                 Else
-                    If Left(dna, Len(tbDokName.Text)) = UCase(tbDokName.Text) Then bWert4 = True
+                    If Strings.Left(dna, Len(tbDokName.Text)) = UCase(tbDokName.Text) Then bWert4 = True
                 End If
             End If
 
             'Dok.Art
             If tbDokArtG.Text = "" And tbDokArtNr.Text = "" And tbDokArtBez.Text = "" Then bWert5 = True
-            If tbDokArtG.Text <> "" And tbDokArtNr.Text = "" And Left(rd.GetValue(14), Len(tbDokArtG.Text)) = tbDokArtG.Text Then bWert5 = True
+            If tbDokArtG.Text <> "" And tbDokArtNr.Text = "" And Strings.Left(rd.GetValue(14), Len(tbDokArtG.Text)) = tbDokArtG.Text Then bWert5 = True
             If tbDokArtG.Text <> "" And tbDokArtNr.Text <> "" Then
                 If rd.GetValue(14) = tbDokArtG.Text And rd.GetValue(15) = tbDokArtNr.Text Then bWert5 = True
             End If
@@ -251,7 +251,7 @@ Partial Public Class FSuche
             If tbDokArtG.Text = "" And tbDokArtNr.Text = "" And tbDokArtBez.Text <> "" Then
                 If AlleDokArt.ContainsKey(rd.GetValue(14) & rd.GetValue(15)) = True Then
                     Dim d As String = AlleDokArt(rd.GetValue(14) & rd.GetValue(15)).Bez
-                    If Left(d, Len(tbDokArtBez.Text)) = tbDokArtBez.Text Then bWert5 = True
+                    If Strings.Left(d, Len(tbDokArtBez.Text)) = tbDokArtBez.Text Then bWert5 = True
                 End If
             End If
 

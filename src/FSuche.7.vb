@@ -47,9 +47,9 @@ Partial Public Class FSuche
             wLicOK = True
             ' wLic9 is read as dd.mm.yyyy. Example: "15.03.2025" with wLic8 ending in 7 gives 15+3
             ' + 2+0*2+2+5*3 + 7 = 44.
-            wCheck = CInt(Val(Left(wLic9, 2)) + Val(Mid(wLic9, 4, 2)))
+            wCheck = CInt(Val(Strings.Left(wLic9, 2)) + Val(Mid(wLic9, 4, 2)))
             wCheck = wCheck + (Val(Mid(wLic9, 7, 1)) + Val(Mid(wLic9, 8, 1)) * 2 + Val(Mid(wLic9, 9, 1)) + Val(Mid(wLic9, 10, 1)) * 3)
-            wCheck = wCheck + Val(Right(wLic8, 1))
+            wCheck = wCheck + Val(Strings.Right(wLic8, 1))
 
             Bf1 = 0
             wLiz = wLic4 & "-" & wLic5 & "-" & wLic6 & "-" & wLic7 & "-" & wLic8
@@ -68,10 +68,10 @@ Partial Public Class FSuche
             ' stored parts. Only the positions compared below matter.
             Dim wLic As String
             wLic = Chr(Bf1)
-            wLic = wLic & "x" & Chr(Asc(Left(wLic1, 1)) + 7)
-            wLic = wLic & "xx-" & Left(wLic3, 1)
+            wLic = wLic & "x" & Chr(Asc(Strings.Left(wLic1, 1)) + 7)
+            wLic = wLic & "xx-" & Strings.Left(wLic3, 1)
             wLic = wLic & Chr(Asc(Mid(wLic1, 2, 1)) + 6)
-            wLic = wLic & "x" & Chr(Val(Mid(wLic9, 4, 2)) + Val(Right(wLic8, 1)) + 32)
+            wLic = wLic & "x" & Chr(Val(Mid(wLic9, 4, 2)) + Val(Strings.Right(wLic8, 1)) + 32)
             wLic = wLic & "x-x" & Chr(Asc(Mid(wLic1, 4, 1)) + 4)
             wLic = wLic & "x" & Chr(Asc(Mid(wLic3, 2, 1)) + 3)
             wLic = wLic & "x-xx" & Chr(Asc(Mid(wLic2, 3, 1)) + 1)
@@ -92,10 +92,10 @@ Partial Public Class FSuche
             wHeute = FormatDateTime(Now, DateFormat.ShortDate)
             ' This assumes a dd?mm?yyyy short date. Both dates become yyyymmdd, so string order
             ' matches date order.
-            wHeute = Right(wHeute, 4) + Mid(wHeute, 4, 2) + Left(wHeute, 2)
+            wHeute = Strings.Right(wHeute, 4) + Mid(wHeute, 4, 2) + Strings.Left(wHeute, 2)
 
             Dim wValid As String
-            wValid = Right(wLic9, 4) + Mid(wLic9, 4, 2) + Left(wLic9, 2)
+            wValid = Strings.Right(wLic9, 4) + Mid(wLic9, 4, 2) + Strings.Left(wLic9, 2)
 
             ' A licence stays valid through its expiry day.
             If wValid < wHeute Then wLicOK = False
