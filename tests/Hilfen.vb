@@ -1,0 +1,90 @@
+Imports System.Globalization
+Imports System.Reflection
+Imports System.Threading
+Imports Formulare = WindowsApplication1.My.MyProject
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Each test runs in a fresh working folder with German culture and new default form instances,
+''' as the program itself joins them through My.Forms.
+''' </summary>
+Public MustInherit Class FormTest
+    Implements IDisposable
+
+    Protected Const T As String = "·"
+    Protected ReadOnly Ordner As String
+
+    Protected Sub New()
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("de-DE")
+        Ordner = Path.Combine(Path.GetTempPath(), "eArchivTest-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(Ordner, "docs"))
+        Directory.SetCurrentDirectory(Ordner)
+        Datei("Partner.dat", "Müller Hans Berlin·Müller·Hans·Hauptstr. 1···10115·Berlin·K100·L200",
+                             "Schmidt Anna Köln·Schmidt·Anna·Ring 2···50667·Köln·K300·")
+        Datei("Person.dat", "Eva Müller·Eva·P1·Müller Hans Berlin")
+        Datei("Nummern.dat", "K100·K100·Kunden-Nr·Müller Hans Berlin", "L200·L200·LF-Nr·Müller Hans Berlin")
+        Datei("DokArt.dat", "    1    1·    1·    1·Rechnung", "    1    2·    1·    2·Brief")
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "eArchiv.ini"), "eArchiv.ini")
+    End Sub
+
+    ''' <summary>The document path in the test folder.</summary>
+    Protected Function Dok(ByVal name As String) As String
+        Return Path.Combine(Ordner, "docs", name)
+    End Function
+
+    ''' <summary>An Index.dat line: 29 fields, Unbez last.</summary>
+    Protected Function IdxZeile(ByVal dokName As String, ByVal name As String, ByVal vorname As String, ByVal ort As String,
+                                ByVal dokNr As String, ByVal datum As String, Optional ByVal hauptDok As String = "",
+                                Optional ByVal unbez As String = "False", Optional ByVal alias1 As String = "") As String
+        File.WriteAllText(Dok(dokName), "Dokument " & dokName)
+        Return String.Join(T, {Dok(dokName), name, vorname, "Hauptstr. 1", "", "", "10115", ort, "K100", "L200", "", "", "Eva", "P1",
+                               "    1", dokNr, "B1", "R1", datum, datum, "", "", hauptDok, alias1, "", "", "", "", unbez})
+    End Function
+
+    Protected Sub Datei(ByVal name As String, ByVal ParamArray zeilen() As String)
+        File.WriteAllLines(name, zeilen)
+    End Sub
+
+    Friend ReadOnly Property Forms As Formulare.MyForms
+        Get
+            Return Formulare.Forms
+        End Get
+    End Property
+
+    ''' <summary>Raises a protected On… event method, as the window system does (Leave, ColumnClick…).</summary>
+    Protected Sub Ereignis(ByVal ziel As Object, ByVal name As String, Optional ByVal args As EventArgs = Nothing)
+        ziel.GetType().GetMethod("On" & name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public,
+                                 Nothing, If(args Is Nothing, {GetType(EventArgs)}, {args.GetType()}), Nothing) _
+            .Invoke(ziel, {If(args, EventArgs.Empty)})
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action and answers each message box it opens with the given button; returns their texts.
+    ''' </summary>
+    Protected Function Meldungen(ByVal aktion As Action, Optional ByVal antwort As DialogResult = DialogResult.OK) As List(Of String)
+        Dim texte As New List(Of String)
+        Dim uhr As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler uhr.Tick, Sub()
+                                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                     If f.GetType().Name = "MessageBoxForm" Then
+                                         texte.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)))
+                                         f.DialogResult = antwort
+                                     End If
+                                 Next
+                             End Sub
+        uhr.Start()
+        Try
+            aktion()
+        Finally
+            uhr.Stop()
+        End Try
+        Return texte
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each p As PropertyInfo In GetType(Formulare.MyForms).GetProperties()
+            If p.CanWrite Then p.SetValue(Formulare.Forms, Nothing)
+        Next
+    End Sub
+End Class
