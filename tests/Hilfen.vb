@@ -82,6 +82,21 @@ Public MustInherit Class FormTest
         Return texte
     End Function
 
+    ''' <summary>Reads the first columns of the rows of a database in the working folder, through the stand-in.</summary>
+    Protected Function Abfrage(ByVal datenbank As String, ByVal sql As String, Optional ByVal spalten As Integer = 1) As List(Of Object())
+        Dim vrb As New Data.SqlServerCe.SqlCeConnection("Data Source=" & datenbank)
+        vrb.Open()
+        Dim bf = vrb.CreateCommand()
+        bf.CommandText = sql
+        Dim rdr = bf.ExecuteReader()
+        Dim zeilen As New List(Of Object())
+        While rdr.Read()
+            zeilen.Add(Enumerable.Range(0, spalten).Select(Function(i) rdr.GetValue(i)).ToArray())
+        End While
+        vrb.Close()
+        Return zeilen
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each p As PropertyInfo In GetType(Formulare.MyForms).GetProperties()
             If p.CanWrite Then p.SetValue(Formulare.Forms, Nothing)
