@@ -609,7 +609,7 @@ Partial Class FIndizieren
         Me.lbDokName.Name = "lbDokName"
         Me.lbDokName.Size = New System.Drawing.Size(38, 15)
         Me.lbDokName.TabIndex = 0
-        Me.lbDokName.Text = "(leer)"
+        Me.lbDokName.Text = "kein Dokument geladen"
         '
         'ListView1
         '

@@ -719,7 +719,7 @@ Public Class FIndizieren
             Else
                 Bf.CommandText = "Insert into Nummern (NKey, Nummer, Art, Partner) values ('"
                 Bf.CommandText &= SqlStr(nummerId) & "', '"
-                Bf.CommandText &= SqlStr(tbVPolice.Text) & "', 'Vers-Police-Nr', '"
+                Bf.CommandText &= SqlStr(tbVPolice.Text) & "', 'VersPolice-Nr', '"
                 Bf.CommandText &= SqlStr(partnerId) & "')"
             End If
             Bf.ExecuteNonQuery()
@@ -815,7 +815,6 @@ Public Class FIndizieren
         End While
 
         If cbzubearbeiten.Checked Then
-            If BVrb.State = ConnectionState.Closed Then BVrb.Open()
             ' FSuche.Arbeitsvorrat is called only when the work-queue file is missing from the
             ' working directory.
             If Not File.Exists("Arbeitsvorrat.sdf") Then

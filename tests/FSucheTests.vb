@@ -3,13 +3,8 @@ Imports WindowsApplication1
 Public Class FSucheTests
     Inherits FormTest
 
-    ''' <summary>Three documents: a (unpaid invoice), b, and c filed under a as its main document.</summary>
     Private Function Suche() As FSuche
-        If Not File.Exists("Index.dat") Then
-            Datei("Index.dat", IdxZeile("a.pdf", "Müller", "Hans", "Berlin", "    1", "05.03.2021", unbez:="True", alias1:="Steuer 2021"),
-                               IdxZeile("b.pdf", "Schmidt", "Anna", "Köln", "    2", "10.04.2022"),
-                               IdxZeile("c.pdf", "Müller", "Hans", "Berlin", "    2", "01.01.2023", hauptDok:=Dok("a.pdf")))
-        End If
+        If Not File.Exists("Index.dat") Then DreiDokumente()
         Dim f As FSuche = Forms.FSuche
         f.Show()
         Return f

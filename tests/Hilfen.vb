@@ -23,7 +23,7 @@ Public MustInherit Class FormTest
         Datei("Partner.dat", "Müller Hans Berlin·Müller·Hans·Hauptstr. 1···10115·Berlin·K100·L200",
                              "Schmidt Anna Köln·Schmidt·Anna·Ring 2···50667·Köln·K300·")
         Datei("Person.dat", "Eva Müller·Eva·P1·Müller Hans Berlin")
-        Datei("Nummern.dat", "K100·K100·Kunden-Nr·Müller Hans Berlin", "L200·L200·LF-Nr·Müller Hans Berlin")
+        Datei("Nummern.dat", "K100Kunden-NrMüller Hans Berlin·K100·Kunden-Nr·Müller Hans Berlin", "L200Nr bei LieferantMüller Hans Berlin·L200·Nr bei Lieferant·Müller Hans Berlin")
         Datei("DokArt.dat", "    1    1·    1·    1·Rechnung", "    1    2·    1·    2·Brief")
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "eArchiv.ini"), "eArchiv.ini")
     End Sub
@@ -41,6 +41,13 @@ Public MustInherit Class FormTest
         Return String.Join(T, {Dok(dokName), name, vorname, "Hauptstr. 1", "", "", "10115", ort, "K100", "L200", "", "", "Eva", "P1",
                                "    1", dokNr, "B1", "R1", datum, datum, "", "", hauptDok, alias1, "", "", "", "", unbez})
     End Function
+
+    ''' <summary>Three documents: a (unpaid invoice), b, and c filed under a as its main document.</summary>
+    Protected Sub DreiDokumente()
+        Datei("Index.dat", IdxZeile("a.pdf", "Müller", "Hans", "Berlin", "    1", "05.03.2021", unbez:="True", alias1:="Steuer 2021"),
+                           IdxZeile("b.pdf", "Schmidt", "Anna", "Köln", "    2", "10.04.2022"),
+                           IdxZeile("c.pdf", "Müller", "Hans", "Berlin", "    2", "01.01.2023", hauptDok:=Dok("a.pdf")))
+    End Sub
 
     Protected Sub Datei(ByVal name As String, ByVal ParamArray zeilen() As String)
         File.WriteAllLines(name, zeilen)
@@ -60,17 +67,28 @@ Public MustInherit Class FormTest
     End Sub
 
     ''' <summary>
-    ''' Runs the action and answers each message box it opens with the given button; returns their texts.
+    ''' Runs the action and answers each message box it opens with the given button, and a file or folder
+    ''' dialog with OK (after typing the given file name) or Cancel; returns the message texts.
     ''' </summary>
-    Protected Function Meldungen(ByVal aktion As Action, Optional ByVal antwort As DialogResult = DialogResult.OK) As List(Of String)
+    Protected Function Meldungen(ByVal aktion As Action, Optional ByVal antwort As DialogResult = DialogResult.OK,
+                                 Optional ByVal datei As String = Nothing) As List(Of String)
         Dim texte As New List(Of String)
         Dim uhr As New Windows.Forms.Timer With {.Interval = 50}
         AddHandler uhr.Tick, Sub()
                                  For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                     If f.GetType().Name = "MessageBoxForm" Then
-                                         texte.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)))
-                                         f.DialogResult = antwort
-                                     End If
+                                     Select Case f.GetType().Name
+                                         Case "MessageBoxForm"
+                                             texte.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)))
+                                             f.DialogResult = antwort
+                                         Case "DialogForm"
+                                             If antwort <> DialogResult.OK Then
+                                                 CType(f.CancelButton, Button).PerformClick()
+                                             Else
+                                                 Dim name As ComboBox = f.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                                                 If datei IsNot Nothing Then name.Text = datei
+                                                 CType(f.AcceptButton, Button).PerformClick()
+                                             End If
+                                     End Select
                                  Next
                              End Sub
         uhr.Start()

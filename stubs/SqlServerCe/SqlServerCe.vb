@@ -29,7 +29,8 @@ Namespace Global.System.Data.SqlServerCe
         Friend ReadOnly Sqlite As SqliteConnection
 
         Public Sub New(ByVal connectionString As String)
-            Sqlite = New SqliteConnection(connectionString & ";Default Timeout=30")
+            ' Like SQL CE, Open refuses a missing file instead of creating it.
+            Sqlite = New SqliteConnection(connectionString & ";FailIfMissing=True;Default Timeout=30")
         End Sub
 
         Public ReadOnly Property State As ConnectionState
