@@ -252,47 +252,45 @@ Public Class FNummern
             Dim Inhalt4 As SqlCeDataReader = Bf.ExecuteReader()
             If Inhalt4.Read Then
                 Bf.CommandText = "Delete Nummern where NKey = @NKey"
+                Bf.ExecuteNonQuery()
             End If
         End If
 
         ' jetzt neuen eintrag 
-        If lv.SelectedItems.Count = 1 Then
-            ' This is reached only with exactly one row selected; whether its key exists decides
-            ' between update and insert.
-            Dim selectedItem As ListViewItem = lv.SelectedItems(0)
-            Dim naa As String = selectedItem.SubItems(0).Text & selectedItem.SubItems(2).Text & selectedItem.SubItems(1).Text
-            Dim art As String = ""
-            If Me.rbBankKto.Checked Then art = "Bankkonto-Nr"
-            If Me.rbKDNr.Checked Then art = "Kunden-Nr"
-            If Me.rbLFNr.Checked Then art = "Nr bei Lieferant"
-            If Me.rbVersPol.Checked Then art = "VersPolice-Nr"
-            Bf.Parameters.Clear()
-            Bf.CommandText = "Select * from Nummern where NKey = @NKey"
-            Bf.Parameters.AddWithValue("@NKey", naa)
-            Dim Inhalt2 As SqlCeDataReader = Bf.ExecuteReader()
-            ' Clearing drops the @NKey of the lookup, so both statements below get the same four
-            ' parameters, added after the branch.
-            Bf.Parameters.Clear()
-            If Inhalt2.Read() Then
-                Bf.CommandText = "Update Nummern set "
-                Bf.CommandText &= "Nummer=@Nummer, "
-                Bf.CommandText &= "Art=@Art, "
-                Bf.CommandText &= "Partner=@Partner"
-                Bf.CommandText &= " where NKey = @NKey"
-            Else
-                Bf.CommandText = "Insert into Nummern (NKey, Nummer, Art, Partner) values ("
-                Bf.CommandText &= "@NKey, "
-                Bf.CommandText &= "@Nummer, "
-                Bf.CommandText &= "@Art, "
-                Bf.CommandText &= "@Partner)"
-            End If
-            Bf.Parameters.AddWithValue("@NKey", naa)
-            Bf.Parameters.AddWithValue("@Nummer", Me.tbNr.Text)
-            Bf.Parameters.AddWithValue("@Art", art)
-            Bf.Parameters.AddWithValue("@Partner", Me.cbPartner.Text)
-            Bf.ExecuteNonQuery()
-            oldkey = naa
+        Dim art As String = ""
+        If Me.rbBankKto.Checked Then art = "Bankkonto-Nr"
+        If Me.rbKDNr.Checked Then art = "Kunden-Nr"
+        If Me.rbLFNr.Checked Then art = "Nr bei Lieferant"
+        If Me.rbVersPol.Checked Then art = "VersPolice-Nr"
+        ' The key is built from the fields, as übernehmen does; whether it exists decides between
+        ' update and insert.
+        Dim naa As String = Me.tbNr.Text & art & Me.cbPartner.Text
+        Bf.Parameters.Clear()
+        Bf.CommandText = "Select * from Nummern where NKey = @NKey"
+        Bf.Parameters.AddWithValue("@NKey", naa)
+        Dim Inhalt2 As SqlCeDataReader = Bf.ExecuteReader()
+        ' Clearing drops the @NKey of the lookup, so both statements below get the same four
+        ' parameters, added after the branch.
+        Bf.Parameters.Clear()
+        If Inhalt2.Read() Then
+            Bf.CommandText = "Update Nummern set "
+            Bf.CommandText &= "Nummer=@Nummer, "
+            Bf.CommandText &= "Art=@Art, "
+            Bf.CommandText &= "Partner=@Partner"
+            Bf.CommandText &= " where NKey = @NKey"
+        Else
+            Bf.CommandText = "Insert into Nummern (NKey, Nummer, Art, Partner) values ("
+            Bf.CommandText &= "@NKey, "
+            Bf.CommandText &= "@Nummer, "
+            Bf.CommandText &= "@Art, "
+            Bf.CommandText &= "@Partner)"
         End If
+        Bf.Parameters.AddWithValue("@NKey", naa)
+        Bf.Parameters.AddWithValue("@Nummer", Me.tbNr.Text)
+        Bf.Parameters.AddWithValue("@Art", art)
+        Bf.Parameters.AddWithValue("@Partner", Me.cbPartner.Text)
+        Bf.ExecuteNonQuery()
+        oldkey = naa
 
         lv.Clear()
         Anzeigen()

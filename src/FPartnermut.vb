@@ -42,14 +42,18 @@ Public Class FPartnermut
             Bf.Parameters.Clear()
             Bf.Parameters.AddWithValue("@PKey", oldPKey)
             rdr = Bf.ExecuteReader()
-            ' The old row is deleted and a new one inserted, so an edit can change the key.
+            ' The old row is deleted and a new one inserted, so an edit can change the key; its
+            ' customer and supplier numbers move to the new row.
+            Dim KundenNr As Object = "", LFNr As Object = ""
             If rdr.Read Then
+                KundenNr = rdr.GetValue(8)
+                LFNr = rdr.GetValue(9)
                 ' The delete reuses the @PKey parameter still set to oldPKey by the select above,
                 ' so Parameters.Clear must not run before it.
                 Bf.CommandText = ("Delete Partner where PKey = @PKey")
                 Bf.ExecuteNonQuery()
             End If
-            Bf.CommandText = ("Insert into Partner (PKey, Name, Vorname, Adr1, Adr2, Adr3, PLZ, Ort, Anrede) values (")
+            Bf.CommandText = ("Insert into Partner (PKey, Name, Vorname, Adr1, Adr2, Adr3, PLZ, Ort, KundenNr, LFNr, Anrede) values (")
             Bf.CommandText += ("@PKey, ")
             Bf.CommandText += ("@Name, ")
             Bf.CommandText += ("@Vorname, ")
@@ -58,6 +62,7 @@ Public Class FPartnermut
             Bf.CommandText += ("@Adr3, ")
             Bf.CommandText += ("@PLZ, ")
             Bf.CommandText += ("@Ort, ")
+            Bf.CommandText += ("@KundenNr, @LFNr, ")
             Bf.CommandText += "@Anrede)"
             Bf.Parameters.Clear()
             Bf.Parameters.AddWithValue("@PKey", sPKey)
@@ -68,6 +73,8 @@ Public Class FPartnermut
             Bf.Parameters.AddWithValue("@Adr3", tbAdr3.Text)
             Bf.Parameters.AddWithValue("@PLZ", tbPLZ.Text)
             Bf.Parameters.AddWithValue("@Ort", tbOrt.Text)
+            Bf.Parameters.AddWithValue("@KundenNr", KundenNr)
+            Bf.Parameters.AddWithValue("@LFNr", LFNr)
             Bf.Parameters.AddWithValue("@Anrede", cbAnrede.Text)
             Bf.ExecuteNonQuery()
             Bf.CommandText = ("Select * from Anrede where Titel = @Titel")

@@ -39,7 +39,6 @@ Public Class FPerson
     End Sub
 
     Private Sub tbPartner_TextChanged(sender As System.Object, e As System.EventArgs) Handles tbPartner.TextChanged
-        tempStop = False
         ' Assigning Text inside its own TextChanged raises the event again only if the text
         ' changed; the second pass finds no apostrophe, so it stops there.
         tbPartner.Text = HoKo(tbPartner.Text)
@@ -47,13 +46,11 @@ Public Class FPerson
     End Sub
 
     Private Sub tbPerson_TextChanged(sender As System.Object, e As System.EventArgs) Handles tbPerson.TextChanged
-        tempStop = False
         tbPerson.Text = HoKo(tbPerson.Text)
         Call AnzeigenP()
     End Sub
 
     Private Sub tbPersonNr_TextChanged(sender As System.Object, e As System.EventArgs) Handles tbPersonNr.TextChanged
-        tempStop = False
         tbPersonNr.Text = HoKo(tbPersonNr.Text)
         Call AnzeigenNr()
     End Sub
@@ -171,7 +168,7 @@ Public Class FPerson
 
                 ' Only the first matching row is used, and column 1 holds the number. If none
                 ' matches, the indexing form keeps its previous value.
-                Bf.CommandText = "Select * from Nummer where Art = 'Kunden-Nr' and Partner = @Wert"
+                Bf.CommandText = "Select * from Nummern where Art = 'Kunden-Nr' and Partner = @Wert"
                 Bf.Parameters.Clear()
                 Bf.Parameters.AddWithValue("@Wert", tbPartner.Text)
                 rdr = Bf.ExecuteReader()
@@ -179,7 +176,7 @@ Public Class FPerson
                     FIndizieren.tbKDNr.Text = rdr.GetValue(1)
                 End If
 
-                Bf.CommandText = "Select * from Nummer where Art = 'Nr bei Lieferant' and Partner = @Wert"
+                Bf.CommandText = "Select * from Nummern where Art = 'Nr bei Lieferant' and Partner = @Wert"
                 Bf.Parameters.Clear()
                 Bf.Parameters.AddWithValue("@Wert", tbPartner.Text)
                 rdr = Bf.ExecuteReader()
@@ -213,6 +210,7 @@ Public Class FPerson
                 tbPersonNr.Text = rdr.GetValue(2)
             End If
         End If
+        tempStop = False
     End Sub
 
 
@@ -249,7 +247,7 @@ Public Class FPerson
                 FIndizieren.tbPPLZ.Text = rdr.GetValue(6)
                 FIndizieren.tbPOrt.Text = rdr.GetValue(7)
 
-                Bf.CommandText = "Select * from Nummer where Art = 'Kunden-Nr' and Partner = @Wert"
+                Bf.CommandText = "Select * from Nummern where Art = 'Kunden-Nr' and Partner = @Wert"
                 Bf.Parameters.Clear()
                 Bf.Parameters.AddWithValue("@Wert", tbPartner.Text)
                 rdr = Bf.ExecuteReader()
@@ -257,7 +255,7 @@ Public Class FPerson
                     FIndizieren.tbKDNr.Text = rdr.GetValue(1)
                 End If
 
-                Bf.CommandText = "Select * from Nummer where Art = 'Nr bei Lieferant' and Partner = @Wert"
+                Bf.CommandText = "Select * from Nummern where Art = 'Nr bei Lieferant' and Partner = @Wert"
                 Bf.Parameters.Clear()
                 Bf.Parameters.AddWithValue("@Wert", tbPartner.Text)
                 rdr = Bf.ExecuteReader()

@@ -3,19 +3,6 @@ Imports WindowsApplication1
 Public Class FIndizierenTests
     Inherits FormTest
 
-    ''' <summary>Opens the indexing window from the search window, as the user does, with no document.</summary>
-    Private Function Indizieren() As FIndizieren
-        DreiDokumente()
-        Forms.FSuche.Show()
-        Forms.FSuche.bnIndex.PerformClick()
-        Return Forms.FIndizieren
-    End Function
-
-    Private Sub Verlasse(ByVal feld As Control, ByVal text As String)
-        feld.Text = text
-        Ereignis(feld, "Leave")
-    End Sub
-
     ''' <summary>Fills a new partner with person and all four numbers.</summary>
     Private Sub NeuerPartner(ByVal f As FIndizieren)
         f.cbHoldIdx.Checked = False

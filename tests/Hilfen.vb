@@ -1,6 +1,7 @@
 Imports System.Globalization
 Imports System.Reflection
 Imports System.Threading
+Imports WindowsApplication1
 Imports Formulare = WindowsApplication1.My.MyProject
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -22,7 +23,7 @@ Public MustInherit Class FormTest
         Directory.SetCurrentDirectory(Ordner)
         Datei("Partner.dat", "Müller Hans Berlin·Müller·Hans·Hauptstr. 1···10115·Berlin·K100·L200",
                              "Schmidt Anna Köln·Schmidt·Anna·Ring 2···50667·Köln·K300·")
-        Datei("Person.dat", "Eva Müller·Eva·P1·Müller Hans Berlin")
+        Datei("Person.dat", "Müller Hans BerlinEva·Eva·P1·Müller Hans Berlin")
         Datei("Nummern.dat", "K100Kunden-NrMüller Hans Berlin·K100·Kunden-Nr·Müller Hans Berlin", "L200Nr bei LieferantMüller Hans Berlin·L200·Nr bei Lieferant·Müller Hans Berlin")
         Datei("DokArt.dat", "    1    1·    1·    1·Rechnung", "    1    2·    1·    2·Brief")
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "eArchiv.ini"), "eArchiv.ini")
@@ -47,6 +48,19 @@ Public MustInherit Class FormTest
         Datei("Index.dat", IdxZeile("a.pdf", "Müller", "Hans", "Berlin", "    1", "05.03.2021", unbez:="True", alias1:="Steuer 2021"),
                            IdxZeile("b.pdf", "Schmidt", "Anna", "Köln", "    2", "10.04.2022"),
                            IdxZeile("c.pdf", "Müller", "Hans", "Berlin", "    2", "01.01.2023", hauptDok:=Dok("a.pdf")))
+    End Sub
+
+    ''' <summary>Opens the indexing window from the search window, as the user does, with no document.</summary>
+    Friend Function Indizieren() As FIndizieren
+        DreiDokumente()
+        Forms.FSuche.Show()
+        Forms.FSuche.bnIndex.PerformClick()
+        Return Forms.FIndizieren
+    End Function
+
+    Protected Sub Verlasse(ByVal feld As Control, ByVal text As String)
+        feld.Text = text
+        Ereignis(feld, "Leave")
     End Sub
 
     Protected Sub Datei(ByVal name As String, ByVal ParamArray zeilen() As String)
