@@ -542,9 +542,7 @@ Public Class FIndizieren
             ' stored index values before the mask is cleared. The event only fires when the text
             ' actually changes.
             lbDokName.Text = Afiles(iFile)
-            If cbHoldIdx.Checked = False Then
-                leereMaske()
-            End If
+            leereMaske()
 
             ' Refreshes the list of files in this folder that still lack index values.
             lv2Fill()

@@ -103,6 +103,17 @@ Public Class FIndizierenTests
     End Sub
 
     <Fact>
+    Public Sub I4_naechstes_Dokument_behaelt_nur_was_eArchiv_ini_einschaltet()
+        Dim f As FIndizieren = Indizieren()
+        File.WriteAllText(Dok("e.pdf"), "e")
+        Meldungen(Sub() f.Button1.PerformClick(), datei:=Dok("c.pdf"))
+        Assert.Equal(Dok("a.pdf"), f.lbHauptDok.Text)
+        f.Button10.PerformClick()
+        Assert.Equal(Dok("e.pdf"), f.lbDokName.Text)
+        Assert.Equal({"Müller", "K100", "Eva", "", "", ""}, {f.tbPName.Text, f.tbKDNr.Text, f.tbPerson.Text, f.tbRGNr.Text, f.tbDokBez.Text, f.lbHauptDok.Text})
+    End Sub
+
+    <Fact>
     Public Sub I5_Indexwerte_loeschen_nach_OK()
         Dim f As FIndizieren = Indizieren()
         f.lbDokName.Text = Dok("b.pdf")
