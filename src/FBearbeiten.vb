@@ -435,6 +435,7 @@ Public Class FBearbeiten
         Dim A As String
         Dim B As String
         If lvB.SelectedItems.Count = 1 Then
+            FAVmut.Close() ' so that its Load reads the new entry
             Dim X As ListViewItem = lvB.SelectedItems(0)
             ' The last column is the zero-width key column.
             A = X.SubItems(lvB.Columns.Count - 1).Text
@@ -461,6 +462,7 @@ Public Class FBearbeiten
         ' This is checked independently of lvB. Tab changes clear both selections, so normally
         ' only one of the two blocks runs.
         If lvT.SelectedItems.Count = 1 Then
+            FAVmut.Close() ' so that its Load reads the new entry
             Dim X As ListViewItem = lvT.SelectedItems(0)
             B = X.SubItems(lvT.Columns.Count - 1).Text
             Bf.CommandText = "Select * from Idx where IKey = @Key"

@@ -105,6 +105,20 @@ Public Class ArbeitsvorratTests
     End Sub
 
     <Fact>
+    Public Sub W5_aendern_bei_offenem_Fenster_zeigt_und_speichert_den_neuen_Eintrag()
+        Dim f As FBearbeiten = Bearbeiten()
+        Dim m As FAVmut = Aendern(f, "a.pdf")
+        m.tbStatus.Text = "Rückruf"
+        m.bnspeichern.PerformClick()
+        m = Aendern(f, "b.pdf")
+        Assert.Equal({Dok("b.pdf"), "", ""}, {m.lbDateiname.Text, m.tbStatus.Text, m.rtbFreitext.Text})
+        m.tbStatus.Text = "erledigt"
+        m.bnspeichern.PerformClick()
+        Assert.Equal({"Rückruf", vbCrLf & "Rückruf", "erledigt", vbCrLf & "erledigt"},
+                     Abfrage("Arbeitsvorrat.sdf", "Select Status, freierText from Vorrat where VKey in ('" & Dok("a.pdf") & "', '" & Dok("b.pdf") & "') order by VKey", 2).SelectMany(Function(z) z))
+    End Sub
+
+    <Fact>
     Public Sub W7_Fall_beenden_schreibt_Historie_und_entfernt_den_Eintrag()
         Dim f As FBearbeiten = Bearbeiten()
         Dim m As FAVmut = Aendern(f, "b.pdf")
