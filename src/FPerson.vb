@@ -278,7 +278,8 @@ Public Class FPerson
     ''' searched in that form.
     ''' </summary>
     Function HoKo(ByVal s As String) As String
-        Return Replace(s, "'", "`")
+        ' Replace gives Nothing for an empty text; & "" turns that back into "".
+        Return Replace(s, "'", "`") & ""
     End Function
 
 

@@ -124,6 +124,21 @@ Public Class DialogTests
     End Sub
 
     <Fact>
+    Public Sub D4_Person_Filter_leeren_zeigt_wieder_alle()
+        Datei("Person.dat", "Müller Hans BerlinEva·Eva·P1·Müller Hans Berlin", "Schmidt Anna KölnOtto·Otto·P2·Schmidt Anna Köln")
+        Indizieren().Button3.PerformClick()
+        Dim f As FPerson = Forms.FPerson
+        Dim felder As TextBox() = {f.tbPartner, f.tbPerson, f.tbPersonNr}
+        Dim werte As String() = {"S", "O", "P2"}
+        For i As Integer = 0 To 2
+            felder(i).Text = werte(i)
+            Assert.Single(f.lv.Items)
+            felder(i).Text = ""
+            Assert.Equal(2, f.lv.Items.Count)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub D5_Nummern_filtern_speichern_loeschen_sortieren()
         Indizieren().Button6.PerformClick()
         Dim f As FNummern = Forms.FNummern
