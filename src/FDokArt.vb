@@ -77,12 +77,14 @@ Public Class FDokArt
         ' Apostrophes are removed here, while the Nr and Bez handlers replace them with a
         ' backtick.
         tbGruppe.Text = Microsoft.VisualBasic.Right(Space(5) + Replace(tbGruppe.Text, "'", ""), 5)
+        If tbGruppe.Text = "     " Then tbGruppe.Text = ""
     End Sub
 
     Private Sub tbNr_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbNr.Leave
         ' -- ersetze in Text <tbNr>
         If tempStop = True Then Exit Sub
         tbNr.Text = Microsoft.VisualBasic.Right(Space(5) + Replace(tbNr.Text, "'", "`"), 5)
+        If tbNr.Text = "     " Then tbNr.Text = ""
     End Sub
     Private Sub tbBez_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbBez.Leave
         ' -- ersetze in Text <tbBez>

@@ -127,6 +127,8 @@ Public Class FPartner
                     FIndizieren.tbPOrt.Text = rdr.GetValue(7)
 
                     '' Nummern isolieren
+                    FIndizieren.tbKDNr.Text = ""
+                    FIndizieren.tbLFNr.Text = ""
 
                     Bf.CommandText = "Select * from Nummern where Art='Kunden-Nr' and Partner=@Partner"
                     Bf.Parameters.Clear()

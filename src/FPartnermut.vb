@@ -77,6 +77,8 @@ Public Class FPartnermut
             Bf.Parameters.AddWithValue("@LFNr", LFNr)
             Bf.Parameters.AddWithValue("@Anrede", cbAnrede.Text)
             Bf.ExecuteNonQuery()
+            ' A further save in this window replaces the row just written.
+            oldPKey = sPKey
             Bf.CommandText = ("Select * from Anrede where Titel = @Titel")
             Bf.Parameters.Clear()
             Bf.Parameters.AddWithValue("@Titel", cbAnrede.Text)

@@ -167,7 +167,9 @@ Public Class FPerson
                 FIndizieren.tbPOrt.Text = rdr.GetValue(7)
 
                 ' Only the first matching row is used, and column 1 holds the number. If none
-                ' matches, the indexing form keeps its previous value.
+                ' matches, the number stays empty.
+                FIndizieren.tbKDNr.Text = ""
+                FIndizieren.tbLFNr.Text = ""
                 Bf.CommandText = "Select * from Nummern where Art = 'Kunden-Nr' and Partner = @Wert"
                 Bf.Parameters.Clear()
                 Bf.Parameters.AddWithValue("@Wert", tbPartner.Text)
@@ -247,6 +249,8 @@ Public Class FPerson
                 FIndizieren.tbPPLZ.Text = rdr.GetValue(6)
                 FIndizieren.tbPOrt.Text = rdr.GetValue(7)
 
+                FIndizieren.tbKDNr.Text = ""
+                FIndizieren.tbLFNr.Text = ""
                 Bf.CommandText = "Select * from Nummern where Art = 'Kunden-Nr' and Partner = @Wert"
                 Bf.Parameters.Clear()
                 Bf.Parameters.AddWithValue("@Wert", tbPartner.Text)

@@ -49,6 +49,17 @@ Public Class DialogTests
     End Sub
 
     <Fact>
+    Public Sub D1_ohne_Gruppe_wird_nichts_gespeichert()
+        Indizieren().Button8.PerformClick()
+        Dim f As FDokArt = Forms.FDokArt
+        Verlasse(f.tbGruppe, "")
+        Verlasse(f.tbNr, "5")
+        f.tbBez.Text = "Ohne Gruppe"
+        f.btSpeichern.PerformClick()
+        Assert.Equal(2, Abfrage("eArchiv.sdf", "Select DKey from DokArt").Count)
+    End Sub
+
+    <Fact>
     Public Sub D2_Partner_suchen_waehlen_und_uebernehmen()
         Dim fi As FIndizieren = Indizieren()
         fi.Button2.PerformClick()
@@ -68,12 +79,12 @@ Public Class DialogTests
         fi.Button2.PerformClick()
         Waehle(Forms.FPartner.lv, 1)
         Ereignis(Forms.FPartner.lv, "DoubleClick")
-        Assert.Equal({"Schmidt", "Köln", "50667"}, {fi.tbPName.Text, fi.tbPOrt.Text, fi.tbPPLZ.Text})
+        Assert.Equal({"Schmidt", "Köln", "50667", "", ""}, {fi.tbPName.Text, fi.tbPOrt.Text, fi.tbPPLZ.Text, fi.tbKDNr.Text, fi.tbLFNr.Text})
         Assert.Equal("Schmidt Anna Köln", Forms.FSuche.cbPartner.Text)
     End Sub
 
     <Fact>
-    Public Sub D3_Partner_aendern_loeschen_abbrechen()
+    Public Sub D3_Partner_aendern_zweimal_speichern_loeschen_abbrechen()
         Indizieren().Button2.PerformClick()
         Waehle(Forms.FPartner.lv, 1)
         Forms.FPartner.bnMut.PerformClick()
@@ -82,8 +93,10 @@ Public Class DialogTests
         f.cbAnrede.Text = "Frau"
         f.bnspeichern.PerformClick()
         Assert.Equal({"Müller Hans Berlin", "Schmidt Anna Bonn"}, Abfrage("eArchiv.sdf", "Select PKey from Partner order by PKey").Select(Function(z) z(0)))
-        Assert.Equal("K300", Abfrage("eArchiv.sdf", "Select KundenNr from Partner where Ort = 'Bonn'").Single()(0))
         Assert.Contains("Frau", f.cbAnrede.Items.Cast(Of String))
+        f.tbAdr1.Text = "Ring 3"
+        f.bnspeichern.PerformClick()
+        Assert.Equal({"Schmidt Anna Bonn", "Ring 3", "K300"}, Abfrage("eArchiv.sdf", "Select PKey, Adr1, KundenNr from Partner where Name = 'Schmidt'", 3).Single())
         f.bnabbrechen.PerformClick()
         Assert.True(f.IsDisposed)
 
@@ -121,6 +134,20 @@ Public Class DialogTests
         Forms.FPerson.tbPersonNr.Text = "P2"
         Forms.FPerson.btÜbernehmen.PerformClick()
         Assert.Equal({"Otto", "Schmidt"}, {fi.tbPerson.Text, fi.tbPName.Text})
+    End Sub
+
+    <Fact>
+    Public Sub D4_Doppelklick_und_uebernehmen_bringen_keine_fremden_Nummern()
+        Datei("Person.dat", "Müller Hans BerlinEva·Eva·P1·Müller Hans Berlin", "Schmidt Anna KölnOtto·Otto·P2·Schmidt Anna Köln")
+        Dim fi As FIndizieren = Indizieren()
+        For Each doppelklick As Boolean In {True, False}
+            fi.tbKDNr.Text = "K100"
+            fi.tbLFNr.Text = "L200"
+            fi.Button3.PerformClick()
+            Waehle(Forms.FPerson.lv, 1)
+            If doppelklick Then Ereignis(Forms.FPerson.lv, "DoubleClick") Else Forms.FPerson.btÜbernehmen.PerformClick()
+            Assert.Equal({"Otto", "Schmidt", "", ""}, {fi.tbPerson.Text, fi.tbPName.Text, fi.tbKDNr.Text, fi.tbLFNr.Text})
+        Next
     End Sub
 
     <Fact>
