@@ -32,7 +32,7 @@ Public Class FBearbeiten
     Dim Brdr As SqlCeDataReader
     'Sortierung Bearbeiten Anzeige
     Dim wReihenfolge As String = ""
-    Dim wCol As Integer = 0
+    Dim wCol As Integer = -1
 
 
     ''' <summary>
@@ -532,6 +532,8 @@ Public Class FBearbeiten
         Dim Datums As Boolean = False
         Dim SF As Integer
 
+        ' An empty list has nothing to sort.
+        If lvB.Items.Count = 0 Then Exit Sub
         'Sortier Reihenfolge umschalten
         If wReihenfolge = "" Or wReihenfolge = " ASC" Then wReihenfolge = " DESC" Else wReihenfolge = " ASC"
         'wenn andere Spalte geklickt, dann Sortierreihenfolge aufsteigend
@@ -715,6 +717,8 @@ Public Class FBearbeiten
         Dim Datums As Boolean = False
         Dim SF As Integer
 
+        ' An empty list has nothing to sort.
+        If lvT.Items.Count = 0 Then Exit Sub
         'Sortier Reihenfolge umschalten
         If wReihenfolge = "" Or wReihenfolge = " ASC" Then wReihenfolge = " DESC" Else wReihenfolge = " ASC"
         'wenn andere Spalte geklickt, dann Sortierreihenfolge aufsteigend
@@ -858,15 +862,18 @@ Public Class FBearbeiten
                         Dim DocA As String = Strings.Right(FormatDateTime(Now, DateFormat.ShortDate), 4) & Mid(FormatDateTime(Now, DateFormat.ShortDate), 4, 2) & Strings.Left(FormatDateTime(Now, DateFormat.ShortDate), 2)
                         Dim DocD As String = Strings.Right(P3, 4) & Mid(P3, 4, 2) & Strings.Left(P3, 2)
 
-                        ' Only rows whose Termin is still after today are added to lvT.
+                        ' Only rows whose Termin is still after today are added to lvT; a row that
+                        ' has become due since the list was built is left out.
                         If DocD > DocA Then
                             If DK = 1 Then Item = lvT.Items.Add(P5)
                         End If
-                        If DK > 1 Then Item.SubItems.Add(P5)
+                        If DK > 1 And Item IsNot Nothing Then Item.SubItems.Add(P5)
                     Next DK
-                    Item.SubItems.Add(P4) 'freie Text
-                    Item.SubItems.Add(Dat) 'im Termin seit
-                    Item.SubItems.Add(P1) 'IKey
+                    If Item IsNot Nothing Then
+                        Item.SubItems.Add(P4) 'freie Text
+                        Item.SubItems.Add(Dat) 'im Termin seit
+                        Item.SubItems.Add(P1) 'IKey
+                    End If
                 End If
             End If
         Next

@@ -13,10 +13,14 @@ Public Class FDokArt
     Dim Bf As SqlCeCommand = Vrb.CreateCommand
 
     Private Sub FDokArt_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' One connection stays open for the form's lifetime, and all queries share the command Bf.
+        ' One connection stays open until the form closes, and all queries share the command Bf.
         If Vrb.State = ConnectionState.Closed Then Vrb.Open()
         Anzeigen()
         tempStop = False
+    End Sub
+
+    Private Sub FDokArt_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        Vrb.Close()
     End Sub
 
     Private Sub btEnde_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btEnde.Click
@@ -63,6 +67,7 @@ Public Class FDokArt
                 Bf.CommandText += "@Nr, "
                 Bf.CommandText += "@Bez)"
             End If
+            rd.Close()
             Bf.Parameters.AddWithValue("@Gruppe", tbGruppe.Text)
             Bf.Parameters.AddWithValue("@Nr", tbNr.Text)
             Bf.Parameters.AddWithValue("@Bez", tbBez.Text)
@@ -114,6 +119,7 @@ Public Class FDokArt
                 row = lv.Items.Add(rd.GetValue(1) & "/" & rd.GetValue(2))
                 row.SubItems.Add(rd.GetValue(3))
             End While
+            rd.Close()
 
         End If
     End Sub
@@ -142,6 +148,7 @@ Public Class FDokArt
                 FIndizieren.tbDokNr.Text = tbNr.Text
                 FIndizieren.tbDokBez.Text = tbBez.Text
             End If
+            rd.Close()
         End If
 
         tempStop = False
@@ -173,6 +180,7 @@ Public Class FDokArt
                 FIndizieren.tbDokNr.Text = tbNr.Text
                 FIndizieren.tbDokBez.Text = tbBez.Text
             End If
+            rd.Close()
             Me.Close()
 
         End If
@@ -199,6 +207,7 @@ Public Class FDokArt
                 tbNr.Text = rd.GetValue(2)
                 tbBez.Text = rd.GetValue(3)
             End If
+            rd.Close()
             oldkey = AKey
         End If
         tempStop = False
@@ -225,7 +234,9 @@ Public Class FDokArt
             Bf.Parameters.AddWithValue("@DKey", AKey)
 
             rd = Bf.ExecuteReader
-            If rd.Read Then
+            Dim gefunden As Boolean = rd.Read
+            rd.Close()
+            If gefunden Then
                 ' -- "AKey" schon vorhanden, also Delete vorbereiten und "Anzeige" neu lesen
                 Bf.CommandText = "Delete DokArt where DKey = @DKey"
                 Bf.ExecuteNonQuery()

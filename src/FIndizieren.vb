@@ -268,11 +268,11 @@ Public Class FIndizieren
                 lbDokName.Text = openFileDialog1.FileName
                 wDokPfad = Path.GetDirectoryName(openFileDialog1.FileName)
                 wDokName = Path.GetFileName(openFileDialog1.FileName)
+                ' Enabled only once a document is opened, since the next document is searched in
+                ' its folder.
+                Button10.Enabled = True
             End If
         End Using
-
-        ' Enabled even when the dialog was cancelled.
-        Button10.Enabled = True
 
     End Sub
 
@@ -527,9 +527,9 @@ Public Class FIndizieren
         For iFile = 0 To i
             Bf.CommandText = "Select * from Idx where IKey ='" & SqlStr(Afiles(iFile)) & "'"
             rdr = Bf.ExecuteReader
-            If rdr.Read = False Then
+            ' The thumbnail cache Thumbs.db is no document and is passed over.
+            If rdr.Read = False And Path.GetFileName(Afiles(iFile)) <> "Thumbs.db" Then
                 temp = True
-                If Afiles(iFile) = "Thumbs.db" Then temp = False
                 Exit For
             End If
         Next

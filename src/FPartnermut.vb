@@ -38,6 +38,7 @@ Public Class FPartnermut
             ' The key joins name, first name and town with single spaces: "A", "B", "C" gives "A B
             ' C"; an empty first name gives "A  C".
             Dim sPKey As String = tbName.Text & " " & tbVorname.Text & " " & tbOrt.Text
+            Bf.Transaction = Vrb.BeginTransaction()
             Bf.CommandText = ("Select * from Partner where PKey = @PKey")
             Bf.Parameters.Clear()
             Bf.Parameters.AddWithValue("@PKey", oldPKey)
@@ -76,7 +77,18 @@ Public Class FPartnermut
             Bf.Parameters.AddWithValue("@KundenNr", KundenNr)
             Bf.Parameters.AddWithValue("@LFNr", LFNr)
             Bf.Parameters.AddWithValue("@Anrede", cbAnrede.Text)
-            Bf.ExecuteNonQuery()
+            ' Delete and insert are one transaction: if the insert fails, for instance because
+            ' another partner has the new key, the old row stays.
+            Try
+                Bf.ExecuteNonQuery()
+            Catch ex As Exception
+                Bf.Transaction.Rollback()
+                Bf.Transaction = Nothing
+                MsgBox("Der Partner wurde nicht gespeichert: " & ex.Message)
+                Exit Sub
+            End Try
+            Bf.Transaction.Commit()
+            Bf.Transaction = Nothing
             ' A further save in this window replaces the row just written.
             oldPKey = sPKey
             Bf.CommandText = ("Select * from Anrede where Titel = @Titel")

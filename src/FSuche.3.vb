@@ -119,7 +119,8 @@ Partial Public Class FSuche
             End If
             'Suche "*Text"
             If Strings.Left(cbPartner.Text, 1) = "*" And Strings.Right(cbPartner.Text, 1) = "*" Then
-                Dim pStr As String = Mid(cbPartner.Text, 2, Len(cbPartner.Text) - 2)
+                ' A lone "*" leaves an empty text, which every partner contains.
+                Dim pStr As String = Mid(cbPartner.Text, 2, Math.Max(Len(cbPartner.Text) - 2, 0))
                 If InStr(UCase(pa), UCase(pStr)) > 0 Then
                     bWert = True
                 End If

@@ -120,7 +120,9 @@ Partial Public Class FSuche
 
         lv.View = View.Details
 
-        nr = 0
+        ' Starting at 1000000000 gives every appended row number ten digits, so no two rows get
+        ' the same key ("1" in row 12 and "11" in row 2 would both give "112").
+        nr = 1000000000
         suchbuch = New SortedDictionary(Of String, Index)
         For Each listItm In lv.Items
             nr = nr + 1
@@ -131,7 +133,7 @@ Partial Public Class FSuche
                 & Mid(listItm.SubItems(zDatumDok).Text, 4, 2) _
                 & Microsoft.VisualBasic.Left(listItm.SubItems(zDatumDok).Text, 2)
             If (e.Column = zNachname) Then
-                ' The row number is appended so rows with the same cell text get different keys.
+                ' The row number is appended so every row gets its own key.
                 ' Otherwise SortedDictionary.Add throws on the duplicate. Keys compare as text, so
                 ' numbers sort by digits: "100…" comes before "20…".
                 wert = listItm.SubItems(zNachname).Text & nr

@@ -127,9 +127,9 @@ Partial Public Class FSuche
             Bf.Parameters.Clear()
             While r.Read
 
-                ' Unlike the main document, this indexes DokL directly, so a type key missing from
-                ' DokArt throws KeyNotFoundException.
-                Dok2 = DokL.Item(r.GetValue(14) & r.GetValue(15)).Bez
+                ' As for the main document, an unknown type leaves the name empty.
+                Dok2 = ""
+                If DokL.ContainsKey(r.GetValue(14) & r.GetValue(15)) Then Dok2 = DokL.Item(r.GetValue(14) & r.GetValue(15)).Bez
 
                 itm = lv.Items.Add(Dok2)
                 If cbPartner.Text = "" Then itm.SubItems.Add(r.GetValue(1) & " " & r.GetValue(2) & " " & r.GetValue(7))

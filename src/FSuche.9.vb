@@ -12,17 +12,17 @@ Partial Public Class FSuche
         Dim sb As String
         sb = "%PDF-1.6" + vbCrLf
 
-        sb = sb + "1 0 obj <</Lang(DE) /Outlines 2 0 R /Pages 4 0 R /Type /Catalog>> endobj" + vbCrLf
+        sb = sb + "1 0 obj <</Lang(DE) /Outlines 2 0 R /Pages 3 0 R /Type /Catalog>> endobj" + vbCrLf
         sb = sb + "2 0 obj <</Count 0 /Type /Outlines>> endobj" + vbCrLf
         sb = sb + "3 0 obj <</Kids [4 0 R] /Count 1 /Type /Pages>> endobj" + vbCrLf
         ' A media box of 595.276 by 841.89 points is A4: 210 mm / 25.4 × 72 ≈ 595.276.
-        sb = sb + "4 0 obj <</Parent 3 0 R /Mediabox [0 0 595.276 841.89] /Resources 5 0 R /Contents 8 0 R /Type /Page>> endobj" + vbCrLf
-        sb = sb + "5 0 obj <<Font <</F1 6 0 R>> /ProcSet [/PDF /Text /ImageB /ImageC /ImageI]>> endobj" + vbCrLf
+        sb = sb + "4 0 obj <</Parent 3 0 R /MediaBox [0 0 595.276 841.89] /Resources 5 0 R /Contents 8 0 R /Type /Page>> endobj" + vbCrLf
+        sb = sb + "5 0 obj <</Font <</F1 6 0 R>> /ProcSet [/PDF /Text /ImageB /ImageC /ImageI]>> endobj" + vbCrLf
         sb = sb + "6 0 obj <</BaseFont /Helvetica /Subtype /Type1 /Name /F1 /Encoding /MacRomanEncoding /Type /Font>> endobj" + vbCrLf
         sb = sb + "7 0 obj <</Creator (Tex) /Producer (SM) /CreationDate (20140322120000Z)>> endobj" + vbCrLf
 
         ' /Length has to give the byte count of the stream data between the stream line and
-        ' endstream.
+        ' endstream; the 547 is replaced by the measured count below.
         sb = sb + "8 0 obj << /Length 547 >>" + vbCrLf
         sb = sb + "stream" + vbCrLf
         Dim s As Integer = Len(sb)
@@ -32,7 +32,7 @@ Partial Public Class FSuche
         sb = sb + "  72 550 20 20 re f" + vbCrLf
         sb = sb + "  0 0 0 rg "
         sb = sb + "  /F1 11 Tf 13 TL" + vbCrLf
-        sb = sb + "  T* (falls Euch das interessiert...) Tj /F2 11 Tf 0.5 1 0.5 rg T*  (und ich das sagen will) Tj /F1 11 Tf 0 0 0 rg ET " + vbCrLf
+        sb = sb + "  T* (falls Euch das interessiert...) Tj /F1 11 Tf 0.5 1 0.5 rg T*  (und ich das sagen will) Tj /F1 11 Tf 0 0 0 rg ET " + vbCrLf
         sb = sb + "  BT 72 500 Td (nun wollen wir noch die zweite Zeile sehen) Tj ET" + vbCrLf
         sb = sb + "  0.1 w 72 468 m 518 468 l f" + vbCrLf
         ' Two Bézier arcs of radius 100 around (200, 100); the control points sit 100 × 0.5523 =
@@ -43,34 +43,37 @@ Partial Public Class FSuche
 
         Dim e1 As Integer
         e1 = Len(sb)
+        sb = Replace(sb, "/Length 547", "/Length " & (e1 - s))
         sb = sb + "endstream" + vbCrLf
         sb = sb + "endobj" + vbCrLf
         Dim s2 As Integer
         s2 = Len(sb)
-        ' Referenztabelle
+        ' Referenztabelle: each object starts right after the line break before "n 0 obj".
         sb = sb + "xref 0 9" + vbCrLf
         ' Object 0 heads the free list and always carries generation 65535.
         sb = sb + "0000000000 65535 f " + vbCrLf
-        sb = sb + "0000000010 00000 n " + vbCrLf
-        sb = sb + "0000000130 00000 n " + vbCrLf
-        sb = sb + "0000000186 00000 n " + vbCrLf
-        sb = sb + "0000000296 00000 n " + vbCrLf
-        sb = sb + "0000000381 00000 n " + vbCrLf
-        sb = sb + "0000000480 00000 n " + vbCrLf
-        sb = sb + "0000000513 00000 n " + vbCrLf
-        sb = sb + "0000000604 00000 n " + vbCrLf
+        sb = sb + Format(InStr(sb, vbCrLf & "1 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
+        sb = sb + Format(InStr(sb, vbCrLf & "2 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
+        sb = sb + Format(InStr(sb, vbCrLf & "3 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
+        sb = sb + Format(InStr(sb, vbCrLf & "4 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
+        sb = sb + Format(InStr(sb, vbCrLf & "5 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
+        sb = sb + Format(InStr(sb, vbCrLf & "6 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
+        sb = sb + Format(InStr(sb, vbCrLf & "7 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
+        sb = sb + Format(InStr(sb, vbCrLf & "8 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
         sb = sb + "trailer" + vbCrLf
-        sb = sb + "<< /Size 8" + vbCrLf
+        sb = sb + "<< /Size 9" + vbCrLf
         sb = sb + "/Info 7 0 R" + vbCrLf
         sb = sb + "/Root 1 0 R" + vbCrLf
         sb = sb + ">>" + vbCrLf
-        ' startxref gives the offset of the xref keyword, taken as the string length before it.
+        ' startxref gives the offset of the xref keyword, taken as the string length before it;
+        ' written with the font's one-byte encoding, each character is one byte.
         sb = sb + "startxref " & s2 & vbCrLf
 
         sb = sb + "%%EOF" + vbCrLf
 
-        ' WriteAllText replaces any existing file of that name.
-        File.WriteAllText("Text.pdf", sb)
+        ' WriteAllText replaces any existing file of that name. MacRoman (code page 10000) is the
+        ' font's encoding.
+        File.WriteAllText("Text.pdf", sb, System.Text.Encoding.GetEncoding(10000))
         ' With a file name, Process.Start goes through the shell, so the program registered for
         ' .pdf opens it.
         Process.Start("Text.pdf")
@@ -111,6 +114,7 @@ Partial Public Class FSuche
         sb = sb + "  400 100 m 400 200 l 410 200 l 410 280 490 280 490 200 c 500 200 l 500 100 l S" + vbCrLf
         Dim e As Integer
         e = Len(sb)
+        sb = Replace(sb, "/Length 547", "/Length " & (e - s))
         sb = sb + "endstream" + vbCrLf
         sb = sb + "endobj" + vbCrLf
         Dim s2 As Integer
@@ -118,13 +122,13 @@ Partial Public Class FSuche
         ' Referenztabelle
         sb = sb + "xref 0 8" + vbCrLf
         sb = sb + "0000000000 65535 f " + vbCrLf
-        sb = sb + "0000000010 00000 n " + vbCrLf
-        sb = sb + "0000000054 00000 n " + vbCrLf
-        sb = sb + "0000000111 00000 n " + vbCrLf
-        sb = sb + "0000000288 00000 n " + vbCrLf
-        sb = sb + "0000000401 00000 n " + vbCrLf
-        sb = sb + "0000000476 00000 n " + vbCrLf
-        sb = sb + "0000000533 00000 n " + vbCrLf
+        sb = sb + Format(InStr(sb, vbCrLf & "1 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
+        sb = sb + Format(InStr(sb, vbCrLf & "2 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
+        sb = sb + Format(InStr(sb, vbCrLf & "3 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
+        sb = sb + Format(InStr(sb, vbCrLf & "4 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
+        sb = sb + Format(InStr(sb, vbCrLf & "5 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
+        sb = sb + Format(InStr(sb, vbCrLf & "6 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
+        sb = sb + Format(InStr(sb, vbCrLf & "7 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
         ' Trailer
         sb = sb + "trailer" + vbCrLf
         sb = sb + "<< /Size 8" + vbCrLf
@@ -136,7 +140,8 @@ Partial Public Class FSuche
         ' Dateiende
         sb = sb + "%%EOF" + vbCrLf
 
-        File.WriteAllText("Text16.pdf", sb)
+        ' WinAnsi (code page 1252) is the fonts' encoding.
+        File.WriteAllText("Text16.pdf", sb, System.Text.Encoding.GetEncoding(1252))
         Process.Start("Text16.pdf")
         Me.Close()
 

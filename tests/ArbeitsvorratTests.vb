@@ -61,13 +61,26 @@ Public Class ArbeitsvorratTests
     <Fact>
     Public Sub W3_Spaltenklick_sortiert_Daten_als_Daten_und_kehrt_um()
         Dim f As FBearbeiten = Bearbeiten()
-        ' The queue starts as if sorted ascending by the first column, so its first click gives the descending order.
-        Ereignis(f.lvB, "ColumnClick", New ColumnClickEventArgs(0))
-        Assert.Equal({Dok("c.pdf"), Dok("b.pdf"), Dok("a.pdf")}, Dokumente(f.lvB))
         Ereignis(f.lvB, "ColumnClick", New ColumnClickEventArgs(0))
         Assert.Equal({Dok("a.pdf"), Dok("b.pdf"), Dok("c.pdf")}, Dokumente(f.lvB))
+        Ereignis(f.lvB, "ColumnClick", New ColumnClickEventArgs(0))
+        Assert.Equal({Dok("c.pdf"), Dok("b.pdf"), Dok("a.pdf")}, Dokumente(f.lvB))
         Ereignis(f.lvB, "ColumnClick", New ColumnClickEventArgs(1))
         Assert.Equal({"Müller Hans Berlin", "Müller Hans Berlin", "Schmidt Anna Köln"}, f.lvB.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
+    End Sub
+
+    <Fact>
+    Public Sub W3_Spaltenklick_in_leerer_Liste_und_nach_faellig_gewordenem_Termin()
+        Dim f As FBearbeiten = Bearbeiten()
+        Ereignis(f.lvT, "ColumnClick", New ColumnClickEventArgs(0))
+        Abfrage("Arbeitsvorrat.sdf", "Update Vorrat set Termin = '31.12.2099'")
+        f.tcB.SelectedTab = f.tp3
+        f.tcB.SelectedTab = f.tp1
+        Assert.Equal(3, f.lvT.Items.Count)
+        Ereignis(f.lvB, "ColumnClick", New ColumnClickEventArgs(0))
+        Abfrage("Arbeitsvorrat.sdf", "Update Vorrat set Termin = '" & Today.ToString("dd.MM.yyyy") & "' where VKey = '" & Dok("a.pdf") & "'")
+        Ereignis(f.lvT, "ColumnClick", New ColumnClickEventArgs(0))
+        Assert.Equal({Dok("b.pdf"), Dok("c.pdf")}, Dokumente(f.lvT))
     End Sub
 
     <Fact>

@@ -97,6 +97,11 @@ Public Class DialogTests
         f.tbAdr1.Text = "Ring 3"
         f.bnspeichern.PerformClick()
         Assert.Equal({"Schmidt Anna Bonn", "Ring 3", "K300"}, Abfrage("eArchiv.sdf", "Select PKey, Adr1, KundenNr from Partner where Name = 'Schmidt'", 3).Single())
+        f.tbName.Text = "Müller"
+        f.tbVorname.Text = "Hans"
+        f.tbOrt.Text = "Berlin"
+        Assert.StartsWith("Der Partner wurde nicht gespeichert", Meldungen(Sub() f.bnspeichern.PerformClick()).Single())
+        Assert.Equal({"Müller Hans Berlin", "Schmidt Anna Bonn"}, Abfrage("eArchiv.sdf", "Select PKey from Partner order by PKey").Select(Function(z) z(0)))
         f.bnabbrechen.PerformClick()
         Assert.True(f.IsDisposed)
 

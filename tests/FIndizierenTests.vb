@@ -23,6 +23,8 @@ Public Class FIndizierenTests
     <Fact>
     Public Sub I1_Dokument_oeffnen_laedt_die_Indexwerte()
         Dim f As FIndizieren = Indizieren()
+        Meldungen(Sub() f.Button1.PerformClick(), DialogResult.Cancel)
+        Assert.False(f.Button10.Enabled)
         Meldungen(Sub() f.Button1.PerformClick(), datei:=Dok("a.pdf"))
         Assert.Equal(Dok("a.pdf"), f.lbDokName.Text)
         Assert.Equal("Müller", f.tbPName.Text)
@@ -98,6 +100,7 @@ Public Class FIndizierenTests
         Assert.Equal({Dok("d.pdf"), Dok("e.pdf")}, f.lv2.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
         f.NächstesDokumentToolStripMenuItem.PerformClick()
         Assert.Equal(Dok("e.pdf"), f.lbDokName.Text)
+        File.WriteAllText(Dok("Thumbs.db"), "")
         Dim texte = Meldungen(Sub() f.NächstesDokumentToolStripMenuItem.PerformClick())
         Assert.Equal({"Es sind alle Dokumente dieses Verzeichnisses indiziert"}, texte)
     End Sub

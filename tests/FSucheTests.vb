@@ -63,6 +63,10 @@ Public Class FSucheTests
         f.cbPartner.Text = ""
         f.bnSuchen.PerformClick()
         Assert.Equal({"Steuer 2021"}, Spalte(f, "freier Zusatztext"))
+        f.cbPartner.Text = "*"
+        f.tbzuSuch.Text = ""
+        f.bnSuchen.PerformClick()
+        Assert.Equal("3 Treffer", f.rtbIndex.Text)
     End Sub
 
     <Fact>
@@ -113,10 +117,23 @@ Public Class FSucheTests
     End Sub
 
     <Fact>
+    Public Sub S7_Spaltenklick_bei_Text_und_Zeilennummer_wie_in_anderer_Zeile()
+        ' The partner "A Hans Berlin1" in row 1 and "A Hans Berlin" in row 11 both gave the key "A Hans Berlin11".
+        Datei("Index.dat", Enumerable.Range(1, 11).Select(Function(i) IdxZeile("d" & i & ".pdf", "A", "Hans", If(i = 1, "Berlin1", If(i = 11, "Berlin", "Köln")), "    1", "05.03.2021")).ToArray())
+        Dim f As FSuche = Suche()
+        f.bnSuchen.PerformClick()
+        Ereignis(f.lv, "ColumnClick", New ColumnClickEventArgs(1))
+        Assert.Equal({"A Hans Berlin", "A Hans Berlin1", "A Hans Köln"}, Spalte(f, "Partner").Take(3))
+    End Sub
+
+    <Fact>
     Public Sub S8_Dossier_listet_Haupt_und_Unterdokumente()
+        DreiDokumente()
+        File.AppendAllLines("Index.dat", {IdxZeile("d.pdf", "Müller", "Hans", "Berlin", "    9", "01.02.2023", hauptDok:=Dok("a.pdf"))})
         Dim f As FSuche = Gewaehlt("c.pdf")
         f.bnDossier.PerformClick()
-        Assert.Equal({Dok("a.pdf"), Dok("c.pdf")}, Spalte(f, "DokumentName"))
+        Assert.Equal({Dok("a.pdf"), Dok("c.pdf"), Dok("d.pdf")}, Spalte(f, "DokumentName"))
+        Assert.Equal({"Rechnung", "Brief", ""}, Spalte(f, "Dokument"))
     End Sub
 
     <Fact>

@@ -50,6 +50,26 @@ Namespace Global.System.Data.SqlServerCe
         Public Function CreateCommand() As SqlCeCommand
             Return New SqlCeCommand(Me)
         End Function
+
+        Public Function BeginTransaction() As SqlCeTransaction
+            Return New SqlCeTransaction(Sqlite.BeginTransaction())
+        End Function
+    End Class
+
+    Public Class SqlCeTransaction
+        Friend ReadOnly Sqlite As SqliteTransaction
+
+        Friend Sub New(ByVal transaktion As SqliteTransaction)
+            Sqlite = transaktion
+        End Sub
+
+        Public Sub Commit()
+            Sqlite.Commit()
+        End Sub
+
+        Public Sub Rollback()
+            Sqlite.Rollback()
+        End Sub
     End Class
 
     Public Class SqlCeParameterCollection
@@ -70,6 +90,7 @@ Namespace Global.System.Data.SqlServerCe
         Private Shared ReadOnly DeleteOhneFrom As New Regex("^\s*delete\s+(?!from\s)", RegexOptions.IgnoreCase)
 
         Public Property CommandText As String
+        Public Property Transaction As SqlCeTransaction
         Public ReadOnly Property Parameters As New SqlCeParameterCollection
 
         Friend Sub New(ByVal verbindung As SqlCeConnection)
@@ -79,6 +100,7 @@ Namespace Global.System.Data.SqlServerCe
         Private Function Befehl() As SqliteCommand
             Dim cmd As SqliteCommand = mVerbindung.Sqlite.CreateCommand()
             cmd.CommandText = DeleteOhneFrom.Replace(CommandText, "Delete from ")
+            If Transaction IsNot Nothing Then cmd.Transaction = Transaction.Sqlite
             For Each p In Parameters.Werte
                 cmd.Parameters.AddWithValue(p.Key, p.Value)
             Next
@@ -120,6 +142,11 @@ Namespace Global.System.Data.SqlServerCe
         Public Function GetValue(ByVal ordinal As Integer) As Object
             Return mZeilen(mPos)(ordinal)
         End Function
+
+        ''' <summary>Releases the rows; like SQL CE, the reader gives no values after it.</summary>
+        Public Sub Close()
+            mZeilen.Clear()
+        End Sub
     End Class
 
 End Namespace
