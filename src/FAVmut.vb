@@ -33,8 +33,17 @@ Public Class FAVmut
             tbStatus.Text = Brdr.GetValue(3)
             rtbFreitext.Text = Brdr.GetValue(4)
         End If
+        Brdr.Close()
 
 
+    End Sub
+
+    ''' <summary>
+    ''' Both connections are released with the window.
+    ''' </summary>
+    Private Sub FAVmut_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        BVrb.Close()
+        Vrb.Close()
     End Sub
 
     Private Sub tbWartenbis_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbWartenbis.Leave
@@ -158,6 +167,7 @@ Public Class FAVmut
                 .Alias4 = rdr.GetValue(26)
                 .Alias5 = rdr.GetValue(27)
                 .Unbez = rdr.GetValue(28)
+                rdr.Close()
 
 
                 ' The history entry's own key decides between update and insert, so repeated
@@ -200,9 +210,9 @@ Public Class FAVmut
                     Bf.CommandText += "where IKey = @IKey"
                     Bf.Parameters.Clear()
                     ' Parameters are cleared inside each branch, so Alias5 must be added after
-                    ' that Clear and the shared parameters after End If. On update, "; History" is
-                    ' appended to the main document's Alias5, not to the stored history value, so
-                    ' it appears only once.
+                    ' that Clear and the shared parameters after End If. Both branches append
+                    ' "; History" to the main document's Alias5, not to the stored history value,
+                    ' so it appears only once.
                     Bf.Parameters.AddWithValue("@Alias5", .Alias5 & "; History")
                 Else
                     Bf.CommandText = "Insert into Idx (IKey, Name, Vorname, Adr1, Adr2, Adr3, PLZ, Ort, KundenNr, LFNr, Bank, Police, Person, PNr, "
@@ -237,8 +247,9 @@ Public Class FAVmut
                     Bf.CommandText += "@Alias5, "
                     Bf.CommandText += "@Unbez)"
                     Bf.Parameters.Clear()
-                    Bf.Parameters.AddWithValue("@Alias5", .Alias5)
+                    Bf.Parameters.AddWithValue("@Alias5", .Alias5 & "; History")
                 End If
+                rdr.Close()
                 Bf.Parameters.AddWithValue("@IKey", lbDateiname.Text & "-H.txt")
                 Bf.Parameters.AddWithValue("@Name", .Name)
                 Bf.Parameters.AddWithValue("@Vorname", .Vorname)

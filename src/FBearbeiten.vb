@@ -102,6 +102,7 @@ Public Class FBearbeiten
             tbR23.Text = Brdr.GetValue(22)
             tbR24.Text = Brdr.GetValue(23)
         End If
+        Brdr.Close()
 
         ' Every entry has this layout: chars 1-2 order number, 3-4 field number, 5-7 column width,
         ' 8 onward header. For example, tbR2 = "3" with Name checked gives "03" & "02100" & "Name"
@@ -239,10 +240,12 @@ Public Class FBearbeiten
                         Bf.CommandText = "Select * from DokArt where DKey = @Key"
                         Bf.Parameters.Clear()
                         Bf.Parameters.AddWithValue("@Key", P5)
+                        rdr.Close()
                         rdr = Bf.ExecuteReader
                         If rdr.Read Then
                             P5 = rdr.GetValue(3)
                         End If
+                        rdr.Close()
                         ' The DokArt query replaced rdr, so Idx is read again. Fields 16 and later
                         ' in this same row must come from Idx, not DokArt.
                         Bf.CommandText = "Select * from Idx where IKey = @Key"
@@ -299,7 +302,9 @@ Public Class FBearbeiten
                 Item.SubItems.Add(Dat) 'im Termin seit
                 Item.SubItems.Add(P1) 'IKey
             End If
+            rdr.Close()
         Loop
+        Brdr.Close()
 
     End Sub
     ''' <summary>
@@ -451,11 +456,14 @@ Public Class FBearbeiten
                 Bf.CommandText = "Select * from DokArt where DKey = @Key"
                 Bf.Parameters.Clear()
                 Bf.Parameters.AddWithValue("@Key", B)
+                rdr.Close()
                 rdr = Bf.ExecuteReader
                 If rdr.Read Then
                     FAVmut.lbDokArt.Text = rdr.GetValue(3)
                 End If
+                rdr.Close()
             End If
+            rdr.Close()
             FAVmut.Show()
 
         End If
@@ -476,11 +484,14 @@ Public Class FBearbeiten
                 Bf.CommandText = "Select * from DokArt where DKey = @Key"
                 Bf.Parameters.Clear()
                 Bf.Parameters.AddWithValue("@Key", A)
+                rdr.Close()
                 rdr = Bf.ExecuteReader
                 If rdr.Read Then
                     FAVmut.lbDokArt.Text = rdr.GetValue(3)
                 End If
+                rdr.Close()
             End If
+            rdr.Close()
             FAVmut.Show()
         End If
 
@@ -663,10 +674,12 @@ Public Class FBearbeiten
                             Bf.CommandText = "Select * from DokArt where DKey = @Key"
                             Bf.Parameters.Clear()
                             Bf.Parameters.AddWithValue("@Key", P5)
+                            rdr.Close()
                             rdr = Bf.ExecuteReader
                             If rdr.Read Then
                                 P5 = rdr.GetValue(3)
                             End If
+                            rdr.Close()
                             Bf.CommandText = "Select * from Idx where IKey = @Key"
                             Bf.Parameters.Clear()
                             Bf.Parameters.AddWithValue("@Key", P1)
@@ -702,7 +715,9 @@ Public Class FBearbeiten
                     Item.SubItems.Add(Dat) 'im Termin seit
                     Item.SubItems.Add(P1) 'IKey
                 End If
+                rdr.Close()
             End If
+            Brdr.Close()
         Next
     End Sub
 
@@ -834,10 +849,12 @@ Public Class FBearbeiten
                             Bf.CommandText = "Select * from DokArt where DKey = @Key"
                             Bf.Parameters.Clear()
                             Bf.Parameters.AddWithValue("@Key", P5)
+                            rdr.Close()
                             rdr = Bf.ExecuteReader
                             If rdr.Read Then
                                 P5 = rdr.GetValue(3)
                             End If
+                            rdr.Close()
                             Bf.CommandText = "Select * from Idx where IKey = @Key"
                             Bf.Parameters.Clear()
                             Bf.Parameters.AddWithValue("@Key", P1)
@@ -875,7 +892,9 @@ Public Class FBearbeiten
                         Item.SubItems.Add(P1) 'IKey
                     End If
                 End If
+                rdr.Close()
             End If
+            Brdr.Close()
         Next
     End Sub
 

@@ -25,6 +25,7 @@ Public Class FDokOhneIndex
             ' Strict comparison keeps the first row among equal newest dates.
             If älteste < hst Then älteste = hst : Path = System.IO.Path.GetDirectoryName(re.GetValue(0))
         Loop
+        re.Close()
 
         Dim FBD As New FolderBrowserDialog
         Dim strPath As String = ""
@@ -49,6 +50,7 @@ Public Class FDokOhneIndex
             Bf.Parameters.AddWithValue("@IKey", Dok)
             re = Bf.ExecuteReader
             If Not re.Read Then z += 1
+            re.Close()
         Next
         Dim Alle(z) As String
         z = -1
@@ -58,12 +60,17 @@ Public Class FDokOhneIndex
             Bf.Parameters.AddWithValue("@IKey", Dok)
             re = Bf.ExecuteReader
             If Not re.Read Then z += 1 : Alle(z) = Dok
+            re.Close()
         Next
         Bf.Parameters.Clear()
         Array.Sort(Alle)
         For i As Integer = 0 To z
             If Not Alle(i) = "" Then lv.Items.Add(Alle(i))
         Next
+    End Sub
+
+    Private Sub FDokOhneIndex_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        Vrb.Close()
     End Sub
 
     Private Sub lv_DblClick(sender As System.Object, e As System.EventArgs) Handles lv.DoubleClick

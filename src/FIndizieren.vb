@@ -77,6 +77,7 @@ Public Class FIndizieren
         While rdr.Read
             cbAnrede.Items.Add(rdr.GetValue(0))
         End While
+        rdr.Close()
 
     End Sub
 
@@ -338,11 +339,13 @@ Public Class FIndizieren
             ' Rebuilds the DokArt key from the padded group and number loaded from Idx.
             DokArtId = tbDokG.Text & tbDokNr.Text
             Bf.CommandText = "Select * from DokArt where DKey = '" & SqlStr(DokArtId) & "'"
+            rdr.Close()
             rdr = Bf.ExecuteReader
             If rdr.Read Then
                 ' Column 3 of DokArt holds the description.
                 tbDokBez.Text = rdr.GetValue(3)
             End If
+            rdr.Close()
 
             ' The partner key is name, first name and city joined by single spaces, so "A", "B",
             ' "C" give "A B C". An empty first name leaves two spaces, as in "A  C". sichern
@@ -355,7 +358,9 @@ Public Class FIndizieren
                 ' Column 10 of Partner holds the salutation.
                 cbAnrede.Text = rdr.GetValue(10)
             End If
+            rdr.Close()
         End If
+        rdr.Close()
         FVorschau.WebBrowser1.Navigate(lbDokName.Text)
         FVorschau.Text = "Vorschau - " & lbDokName.Text
         Dim y As Integer = My.Computer.Screen.WorkingArea.Height
@@ -414,6 +419,7 @@ Public Class FIndizieren
         If rdr.Read Then
             tbDokBez.Text = rdr.GetValue(3)
         End If
+        rdr.Close()
     End Sub
 
     Private Sub tbDokNr_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbDokNr.Leave
@@ -428,6 +434,7 @@ Public Class FIndizieren
         If rdr.Read Then
             tbDokBez.Text = rdr.GetValue(3)
         End If
+        rdr.Close()
     End Sub
 
     Private Sub tbDokDat_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbDokDat.Leave
@@ -530,8 +537,10 @@ Public Class FIndizieren
             ' The thumbnail cache Thumbs.db is no document and is passed over.
             If rdr.Read = False And Path.GetFileName(Afiles(iFile)) <> "Thumbs.db" Then
                 temp = True
+                rdr.Close()
                 Exit For
             End If
+            rdr.Close()
         Next
 
         Dim j As Integer = iFile + 1
@@ -574,6 +583,7 @@ Public Class FIndizieren
                 Bf.CommandText = "Insert into Anrede (Titel) values ('" & SqlStr(cbAnrede.Text) & "')"
                 Bf.ExecuteNonQuery()
             End If
+            rdr.Close()
         End If
 
 
@@ -614,6 +624,7 @@ Public Class FIndizieren
             Bf.CommandText &= "', '"
             Bf.CommandText &= SqlStr(cbAnrede.Text) & "')"
         End If
+        rdr.Close()
 
         Bf.ExecuteNonQuery()
 
@@ -644,6 +655,7 @@ Public Class FIndizieren
                 Bf.CommandText &= SqlStr(tbPersonNr.Text) & "', '"
                 Bf.CommandText &= SqlStr(partnerId) & "')"
             End If
+            rdr.Close()
             Bf.ExecuteNonQuery()
         End If
 
@@ -666,6 +678,7 @@ Public Class FIndizieren
                 Bf.CommandText &= SqlStr(tbKDNr.Text) & "', 'Kunden-Nr', '"
                 Bf.CommandText &= SqlStr(partnerId) & "')"
             End If
+            rdr.Close()
             Bf.ExecuteNonQuery()
         End If
 
@@ -684,6 +697,7 @@ Public Class FIndizieren
                 Bf.CommandText &= SqlStr(tbLFNr.Text) & "', 'Nr bei Lieferant', '"
                 Bf.CommandText &= SqlStr(partnerId) & "')"
             End If
+            rdr.Close()
             Bf.ExecuteNonQuery()
         End If
 
@@ -702,6 +716,7 @@ Public Class FIndizieren
                 Bf.CommandText &= SqlStr(tbBKonto.Text) & "', 'Bankkonto-Nr', '"
                 Bf.CommandText &= SqlStr(partnerId) & "')"
             End If
+            rdr.Close()
             Bf.ExecuteNonQuery()
         End If
 
@@ -720,6 +735,7 @@ Public Class FIndizieren
                 Bf.CommandText &= SqlStr(tbVPolice.Text) & "', 'VersPolice-Nr', '"
                 Bf.CommandText &= SqlStr(partnerId) & "')"
             End If
+            rdr.Close()
             Bf.ExecuteNonQuery()
         End If
 
@@ -803,6 +819,7 @@ Public Class FIndizieren
             Bf.CommandText &= SqlStr(tbAlias5.Text) & "', '"
             Bf.CommandText &= cbZuBez.Checked & "')"
         End If
+        rdr.Close()
         Bf.ExecuteNonQuery()
         ' Reloads the salutations so that a title added above appears in the list.
         cbAnrede.Items.Clear()
@@ -811,6 +828,7 @@ Public Class FIndizieren
         While rdr.Read
             cbAnrede.Items.Add(rdr.GetValue(0))
         End While
+        rdr.Close()
 
         If cbzubearbeiten.Checked Then
             ' FSuche.Arbeitsvorrat is called only when the work-queue file is missing from the
@@ -836,6 +854,7 @@ Public Class FIndizieren
                 BBf.ExecuteNonQuery()
 
             End If
+            Brdr.Close()
 
         End If
 
@@ -853,10 +872,11 @@ Public Class FIndizieren
         Dim rdr1 As SqlCeDataReader = Bf.ExecuteReader
         If rdr1.Read Then
             Dim msg As MsgBoxResult = MsgBox("Sie wollen die Indexwerte diese Dokumentes löschen?", MsgBoxStyle.OkCancel)
-            If msg = MsgBoxResult.Cancel Then Exit Sub
+            If msg = MsgBoxResult.Cancel Then rdr1.Close() : Exit Sub
             Bf.CommandText = "Delete Idx where IKey ='" & SqlStr(lbDokName.Text) & "'"
             Bf.ExecuteNonQuery()
         End If
+        rdr1.Close()
 
     End Sub
 
@@ -888,6 +908,7 @@ Public Class FIndizieren
             partnerKey = rdr.GetValue(3)
 
         End If
+        rdr.Close()
         Bf.CommandText = "Select * from Partner where PKey = '" & SqlStr(partnerKey) & "'"
         rdr = Bf.ExecuteReader
         ' A match overwrites the partner fields typed so far.
@@ -903,6 +924,7 @@ Public Class FIndizieren
             cbAnrede.Text = rdr.GetValue(10)
 
         End If
+        rdr.Close()
 
     End Sub
 
@@ -916,6 +938,7 @@ Public Class FIndizieren
             partnerKey = rdr.GetValue(3)
 
         End If
+        rdr.Close()
         Bf.CommandText = "Select * from Partner where PKey = '" & SqlStr(partnerKey) & "'"
         rdr = Bf.ExecuteReader
         If rdr.Read Then
@@ -928,6 +951,7 @@ Public Class FIndizieren
             tbPOrt.Text = rdr.GetValue(7)
             cbAnrede.Text = rdr.GetValue(10)
         End If
+        rdr.Close()
     End Sub
 
 
@@ -940,6 +964,7 @@ Public Class FIndizieren
         If rdr.Read Then
             partnerKey = rdr.GetValue(3)
         End If
+        rdr.Close()
         Bf.CommandText = "Select * from Partner where PKey = '" & SqlStr(partnerKey) & "'"
         rdr = Bf.ExecuteReader
         If rdr.Read Then
@@ -952,6 +977,7 @@ Public Class FIndizieren
             tbPOrt.Text = rdr.GetValue(7)
             cbAnrede.Text = rdr.GetValue(10)
         End If
+        rdr.Close()
     End Sub
 
     Private Sub tbVPolice_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbVPolice.Leave
@@ -963,6 +989,7 @@ Public Class FIndizieren
         If rdr.Read Then
             partnerKey = rdr.GetValue(3)
         End If
+        rdr.Close()
         Bf.CommandText = "Select * from Partner where PKey = '" & SqlStr(partnerKey) & "'"
         rdr = Bf.ExecuteReader
         If rdr.Read Then
@@ -975,6 +1002,7 @@ Public Class FIndizieren
             tbPOrt.Text = rdr.GetValue(7)
             cbAnrede.Text = rdr.GetValue(10)
         End If
+        rdr.Close()
     End Sub
 
     Private Sub cbAnrede_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbAnrede.Leave
@@ -1084,6 +1112,7 @@ Public Class FIndizieren
             Bf.CommandText = "Select * from Idx where IKey = '" & SqlStr(Afiles(i)) & "'"
             Dim rdr1 As SqlCeDataReader = Bf.ExecuteReader
             If rdr1.Read = False Then j += 1
+            rdr1.Close()
         Next
         ' Sorted only for the list below; the count does not depend on order.
         Array.Sort(Afiles)
@@ -1097,6 +1126,7 @@ Public Class FIndizieren
             If rdr1.Read = False Then
                 lv2.Items.Add(Afiles(iFile))
             End If
+            rdr1.Close()
         Next
     End Sub
 

@@ -22,6 +22,10 @@ Public Class FNummern
     Dim Vrb As New SqlCeConnection(SQLDB)
     Dim Bf As SqlCeCommand = Vrb.CreateCommand()
 
+    Private Sub FNummern_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        Vrb.Close()
+    End Sub
+
     Private Sub FNummern_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         If Vrb.State = ConnectionState.Closed Then
@@ -35,6 +39,7 @@ Public Class FNummern
             ' Only the first column of Partner is offered for choice.
             Me.cbPartner.Items.Add(Breader.GetValue(0))
         End While
+        Breader.Close()
 
         ' Only when no type is checked yet is "Alle" chosen and the partner preset from the
         ' indexing form's name, first name and place.
@@ -143,6 +148,7 @@ Public Class FNummern
                 ' lookup below.
                 pid = Inhalt2.GetValue(3)
             End If
+            Inhalt2.Close()
             Bf.Parameters.Clear()
             Bf.CommandText = "Select * from Partner where PKey = @PKey"
             Bf.Parameters.AddWithValue("@PKey", pid)
@@ -157,6 +163,7 @@ Public Class FNummern
                 FIndizieren.tbPOrt.Text = Inhalt.GetValue(7)
                 FIndizieren.cbAnrede.Text = Inhalt.GetValue(10)
             End If
+            Inhalt.Close()
         End If
         ' The form closes even when no row was selected.
         Me.Close()
@@ -183,6 +190,7 @@ Public Class FNummern
                 ' The key of the selected row is kept for a later delete or save.
                 oldkey = Inhalt2.GetValue(0)
             End If
+            Inhalt2.Close()
         End If
         tempStop = False
     End Sub
@@ -214,6 +222,7 @@ Public Class FNummern
             If Inhalt2.GetValue(2) = "VersPolice-Nr" Then FIndizieren.tbVPolice.Text = Inhalt2.GetValue(1)
             pid = Inhalt2.GetValue(3)
         End If
+        Inhalt2.Close()
         Bf.Parameters.Clear()
         Bf.CommandText = "Select * from Partner where PKey = @PKey"
         Bf.Parameters.AddWithValue("@PKey", pid)
@@ -228,6 +237,7 @@ Public Class FNummern
             FIndizieren.tbPOrt.Text = Inhalt.GetValue(7)
             FIndizieren.cbAnrede.Text = Inhalt.GetValue(10)
         End If
+        Inhalt.Close()
 
         Me.Close()
     End Sub
@@ -240,10 +250,12 @@ Public Class FNummern
         Bf.Parameters.AddWithValue("@PKey", Me.cbPartner.Text)
         Dim Inhalt3 As SqlCeDataReader = Bf.ExecuteReader()
         If Not Inhalt3.Read Then
+            Inhalt3.Close()
             MsgBox("bitte vorhandenen Partner wählen")
             cbPartner.Focus()
             Exit Sub
         End If
+        Inhalt3.Close()
         'den alten eintrag löschen
         If oldkey <> "" Then
             Bf.Parameters.Clear()
@@ -254,6 +266,7 @@ Public Class FNummern
                 Bf.CommandText = "Delete Nummern where NKey = @NKey"
                 Bf.ExecuteNonQuery()
             End If
+            Inhalt4.Close()
         End If
 
         ' jetzt neuen eintrag 
@@ -285,6 +298,7 @@ Public Class FNummern
             Bf.CommandText &= "@Art, "
             Bf.CommandText &= "@Partner)"
         End If
+        Inhalt2.Close()
         Bf.Parameters.AddWithValue("@NKey", naa)
         Bf.Parameters.AddWithValue("@Nummer", Me.tbNr.Text)
         Bf.Parameters.AddWithValue("@Art", art)
@@ -368,6 +382,7 @@ Public Class FNummern
                 End If
             End If
         End While
+        Inhalt.Close()
 
     End Sub
 
@@ -399,6 +414,7 @@ Public Class FNummern
             k = Nummer.Partner & Nummer.NKey
             Nummern.Add(k, Nummer)
         End While
+        Inhalt.Close()
 
         Dim Nnummer As Nummer
         For Each Nnummer In Nummern.Values

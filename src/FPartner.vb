@@ -18,6 +18,10 @@ Public Class FPartner
 
     Dim rdr As SqlCeDataReader ' wird für die Abfragen aus der Partner-Datenbank benötigt
 
+    Private Sub FPartner_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        Vrb.Close()
+    End Sub
+
     Private Sub FPartner_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If Vrb.State = ConnectionState.Closed Then Vrb.Open()
 
@@ -59,6 +63,7 @@ Public Class FPartner
                     FIndizieren.tbLFNr.Text = rdr.GetValue(9)
 
                 End If
+                rdr.Close()
             End If
 
         End If
@@ -96,6 +101,7 @@ Public Class FPartner
             item.SubItems.Add(rdr.GetValue(6))
             item.SubItems.Add(rdr.GetValue(7))
         End While
+        rdr.Close()
 
     End Sub
 
@@ -136,11 +142,13 @@ Public Class FPartner
 
                     ' The Nummern rows are matched on the same composed key, and column 1 holds
                     ' the number.
+                    rdr.Close()
                     rdr = Bf.ExecuteReader
 
                     If rdr.Read Then
                         FIndizieren.tbKDNr.Text = rdr.GetValue(1)
                     End If
+                    rdr.Close()
 
                     Bf.CommandText = "Select * from Nummern where Art='Nr bei Lieferant' and Partner=@Partner"
                     Bf.Parameters.Clear()
@@ -151,6 +159,7 @@ Public Class FPartner
                     If rdr.Read Then
                        FIndizieren.tbLFNr.Text = rdr.GetValue(1)
                     End If
+                    rdr.Close()
                 End If
 
 
@@ -193,6 +202,7 @@ Public Class FPartner
                 FPartnermut.cbAnrede.Text = rdr.GetValue(10)
 
             End If
+            rdr.Close()
             ' Editing is enabled only after a single selection has filled FPartnermut.
             bnMut.Enabled = True
         End If

@@ -13,6 +13,7 @@ Public Class FPartnermut
         End If
         FVorschau.Text = ("Vorschau - (leer)")
         FSuche.bnIndex.ForeColor = Color.Black
+        Vrb.Close()
     End Sub
     Private Sub FPartnermut_Load(sender As Object, e As System.EventArgs) Handles Me.Load
         If Vrb.State = ConnectionState.Closed Then
@@ -30,6 +31,7 @@ Public Class FPartnermut
         While rdr.Read
             cbAnrede.Items.Add(rdr.GetValue(0))
         End While
+        rdr.Close()
     End Sub
     Private Sub bnspeichern_Click(sender As Object, e As System.EventArgs) Handles bnspeichern.Click
         ' Saving is skipped only when name, first name and town are all empty.
@@ -54,6 +56,7 @@ Public Class FPartnermut
                 Bf.CommandText = ("Delete Partner where PKey = @PKey")
                 Bf.ExecuteNonQuery()
             End If
+            rdr.Close()
             Bf.CommandText = ("Insert into Partner (PKey, Name, Vorname, Adr1, Adr2, Adr3, PLZ, Ort, KundenNr, LFNr, Anrede) values (")
             Bf.CommandText += ("@PKey, ")
             Bf.CommandText += ("@Name, ")
@@ -100,6 +103,7 @@ Public Class FPartnermut
                 Bf.CommandText = ("Insert into Anrede (Titel) values (@Titel)")
                 Bf.ExecuteNonQuery()
             End If
+            rdr.Close()
             cbAnrede.Items.Clear()
             Bf.CommandText = ("Select * from Anrede order by Titel asc")
             Bf.Parameters.Clear()
@@ -107,6 +111,7 @@ Public Class FPartnermut
             While rdr.Read
                 cbAnrede.Items.Add(rdr.GetValue(0))
             End While
+            rdr.Close()
 
         End If
     End Sub
@@ -120,11 +125,12 @@ Public Class FPartnermut
         Bf.Parameters.AddWithValue("@PKey", lbPartner.Text)
         rdr = Bf.ExecuteReader()
         If rdr.Read Then
-            If MsgBox("Wollen Sie diesen Partner wirklich löschen?", MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then Exit Sub
+            If MsgBox("Wollen Sie diesen Partner wirklich löschen?", MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then rdr.Close() : Exit Sub
             ' The delete reuses the @PKey parameter from the select; confirmation is asked only if
             ' the partner exists.
             Bf.CommandText = ("Delete Partner where PKey = @PKey")
             Bf.ExecuteNonQuery()
         End If
+        rdr.Close()
     End Sub
 End Class

@@ -12,6 +12,10 @@ Public Class FPerson
     Dim Bf As SqlCeCommand = Vrb.CreateCommand()
     Dim rdr As SqlCeDataReader
 
+    Private Sub FPerson_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        Vrb.Close()
+    End Sub
+
     Private Sub FPerson_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' The later queries all reuse this one connection and command, so it is opened once here.
         If (Vrb.State = ConnectionState.Closed) Then Vrb.Open()
@@ -31,6 +35,7 @@ Public Class FPerson
             lvItem.SubItems.Add(rdr.GetValue(1))
             lvItem.SubItems.Add(rdr.GetValue(2))
         End While
+        rdr.Close()
     End Sub
 
 
@@ -77,6 +82,7 @@ Public Class FPerson
                 lvItem.SubItems.Add(rdr.GetValue(1))
                 lvItem.SubItems.Add(rdr.GetValue(2))
             End While
+            rdr.Close()
         End If
 
     End Sub
@@ -101,6 +107,7 @@ Public Class FPerson
                 lvItem.SubItems.Add(rdr.GetValue(1))
                 lvItem.SubItems.Add(rdr.GetValue(2))
             End While
+            rdr.Close()
         End If
     End Sub
 
@@ -124,6 +131,7 @@ Public Class FPerson
                 lvItem.SubItems.Add(rdr.GetValue(1))
                 lvItem.SubItems.Add(rdr.GetValue(2))
             End While
+            rdr.Close()
         End If
     End Sub
 
@@ -150,6 +158,7 @@ Public Class FPerson
                 FIndizieren.tbPerson.Text = rdr.GetValue(1)
                 FIndizieren.tbPersonNr.Text = rdr.GetValue(2)
             End If
+            rdr.Close()
 
             ' Uses the partner just copied from the Person row; if no person matched, whatever was
             ' in the box is looked up instead.
@@ -173,10 +182,12 @@ Public Class FPerson
                 Bf.CommandText = "Select * from Nummern where Art = 'Kunden-Nr' and Partner = @Wert"
                 Bf.Parameters.Clear()
                 Bf.Parameters.AddWithValue("@Wert", tbPartner.Text)
+                rdr.Close()
                 rdr = Bf.ExecuteReader()
                 If (rdr.Read) Then
                     FIndizieren.tbKDNr.Text = rdr.GetValue(1)
                 End If
+                rdr.Close()
 
                 Bf.CommandText = "Select * from Nummern where Art = 'Nr bei Lieferant' and Partner = @Wert"
                 Bf.Parameters.Clear()
@@ -185,7 +196,9 @@ Public Class FPerson
                 If (rdr.Read) Then
                     FIndizieren.tbLFNr.Text = rdr.GetValue(1)
                 End If
+                rdr.Close()
             End If
+            rdr.Close()
         End If
 
         ' Closes even when nothing or several rows are selected, leaving the indexing form
@@ -211,6 +224,7 @@ Public Class FPerson
                 tbPerson.Text = rdr.GetValue(1)
                 tbPersonNr.Text = rdr.GetValue(2)
             End If
+            rdr.Close()
         End If
         tempStop = False
     End Sub
@@ -235,6 +249,7 @@ Public Class FPerson
                 FIndizieren.tbPerson.Text = rdr.GetValue(1)
                 FIndizieren.tbPersonNr.Text = rdr.GetValue(2)
             End If
+            rdr.Close()
 
             Bf.CommandText = "Select * from Partner where PKey = @Wert"
             Bf.Parameters.Clear()
@@ -254,10 +269,12 @@ Public Class FPerson
                 Bf.CommandText = "Select * from Nummern where Art = 'Kunden-Nr' and Partner = @Wert"
                 Bf.Parameters.Clear()
                 Bf.Parameters.AddWithValue("@Wert", tbPartner.Text)
+                rdr.Close()
                 rdr = Bf.ExecuteReader()
                 If (rdr.Read) Then
                     FIndizieren.tbKDNr.Text = rdr.GetValue(1)
                 End If
+                rdr.Close()
 
                 Bf.CommandText = "Select * from Nummern where Art = 'Nr bei Lieferant' and Partner = @Wert"
                 Bf.Parameters.Clear()
@@ -266,7 +283,9 @@ Public Class FPerson
                 If (rdr.Read) Then
                     FIndizieren.tbLFNr.Text = rdr.GetValue(1)
                 End If
+                rdr.Close()
             End If
+            rdr.Close()
 
             ' Closes only after both Person and Personen-Nr were filled; otherwise the window
             ' stays open.

@@ -30,6 +30,7 @@ Partial Public Class FSuche
             ' Only the first column of each Partner row is listed, in PKey order.
             cbPartner.Items.Add(dr.GetValue(0))
         Loop
+        dr.Close()
 
         'fertig mit Partner
 
@@ -46,6 +47,7 @@ Partial Public Class FSuche
                 cbDokPfad.Items.Add(dateipfad)
             End If
         Loop
+        dr.Close()
 
         btbez.Enabled = False
         tbbezDat.Enabled = False

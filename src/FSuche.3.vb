@@ -26,6 +26,7 @@ Partial Public Class FSuche
             ' Add throws on a duplicate key, so a repeated PKey stops the search.
             AllePersonen.Add(Pers.PKey, Pers)
         End While
+        rd.Close()
 
         'Suchen Personen-Nummern -----------------
         AlleNummern = New SortedDictionary(Of String, Nummer)
@@ -41,6 +42,7 @@ Partial Public Class FSuche
             End With
             AlleNummern.Add(PNr.NKey, PNr)
         End While
+        rd.Close()
         'Suchen Personen-Nummern
 
         'Suchen Dokument-Art ----------------
@@ -57,6 +59,7 @@ Partial Public Class FSuche
             End With
             AlleDokArt.Add(da.DKey, da)
         End While
+        rd.Close()
 
         ' The key is group plus number run together, the same way the rows' columns 14 and 15 are
         ' joined below.
@@ -330,6 +333,7 @@ Partial Public Class FSuche
                 GoTo l1
             End If
         End While
+        rd.Close()
 
 
         rtbIndex.Text = lv.Items.Count & " Treffer"

@@ -154,6 +154,7 @@ Partial Public Class FSuche
                     dictDokArt.Add(.DKey, ENTRY)                'Datensatz in das Dictionary schreiben (primary key)
                 End With
             End While
+            rdr.Close()
 
             Bf.Parameters.Clear()
             ' The list text is used both as the preview address and as IKey, so the column at
@@ -205,9 +206,10 @@ Partial Public Class FSuche
                 If rdr.GetValue(27) <> "" Then rtbIndex.Text &= rdr.GetValue(27) & vbNewLine
                 If rdr.GetValue(22) <> "" Then rtbIndex.Text &= vbNewLine & "Hauptdokument: " & rdr.GetValue(22) & vbNewLine & vbNewLine 'Hauptdokument
             End If
+            rdr.Close()
 
         End If
-        bnBearbeiten.Enabled = True     'Bearbeiten-Schaltfläche aktivieren
+        bnBearbeiten.Enabled = lv.SelectedItems.Count > 0     'Bearbeiten-Schaltfläche nur mit gewähltem Dokument aktivieren
     End Sub
 
     Private Sub tbDokArtG_Leave(sender As System.Object, e As System.EventArgs) Handles tbDokArtG.Leave
@@ -231,6 +233,7 @@ Partial Public Class FSuche
         If rdr.Read = True Then
             tbDokArtBez.Text = rdr.GetValue(3)                                  'Bezeichnung zuweisen
         End If
+        rdr.Close()
     End Sub
     ''' <summary>
     ''' Same steps as tbDokArtG_Leave, so leaving either field looks up the combined key.
@@ -250,6 +253,7 @@ Partial Public Class FSuche
         If rdr.Read = True Then
             tbDokArtBez.Text = rdr.GetValue(3)                                  'Bezeichnung zuweisen
         End If
+        rdr.Close()
     End Sub
 
 End Class

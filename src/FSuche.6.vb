@@ -21,6 +21,7 @@ Partial Public Class FSuche
                 ' Add throws if DokArt holds the same DKey twice.
                 DokL.Add(Dok.DKey, Dok)
             End While
+            r.Close()
             Dim itm As ListViewItem
             itm = lv.SelectedItems(0)
             ' This reads SpalteDok before the columns are rebuilt, so it must still match the
@@ -72,6 +73,7 @@ Partial Public Class FSuche
                 lv.Columns.Add("Personen-Nr", 80)
                 lv.View = View.Details
             End If
+            r.Close()
 
 
 
@@ -116,6 +118,7 @@ Partial Public Class FSuche
                 itm.SubItems.Add(r.GetValue(12))
                 itm.SubItems.Add(r.GetValue(13))
             End If
+            r.Close()
 
 
             ' Sub-documents are all rows filed under the main key. They follow the main document
@@ -158,6 +161,7 @@ Partial Public Class FSuche
                 itm.SubItems.Add(r.GetValue(13))
 
             End While
+            r.Close()
         End If
     End Sub
 
@@ -177,8 +181,10 @@ Partial Public Class FSuche
         Bf.Parameters.Clear()
         ' If the key is not in Idx, nothing is updated or coloured.
         If Not r.Read Then
+            r.Close()
             Exit Sub
         End If
+        r.Close()
         Bf.CommandText = "Update Idx set DatumBez = @DatumBez, Unbez = 'False' where IKey = @IKey"
         Bf.Parameters.Clear()
         ' The date is passed as the raw entered text. Its format is not checked here.

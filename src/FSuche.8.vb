@@ -236,7 +236,9 @@ Partial Public Class FSuche
                     BBf.CommandText &= FormatDateTime(Now, DateFormat.ShortDate) & "', '', '', '')"
                     BBf.ExecuteNonQuery()
                 End If
+                Brdr.Close()
             End If
+            idxrdr.Close()
 
 
         End If
@@ -289,6 +291,7 @@ Partial Public Class FSuche
             ' Column 0 is PKey, so the box lists partner keys in ascending order, not names.
             cbPartner.Items.Add(PartnerRDR.GetValue(0))
         Loop
+        PartnerRDR.Close()
 
         cbDokPfad.Items.Clear()
         Bf.CommandText = "Select * from Idx order by IKey asc"
@@ -302,5 +305,6 @@ Partial Public Class FSuche
                 cbDokPfad.Items.Add(Pfad)
             End If
         Loop
+        IdxRDR.Close()
     End Sub
 End Class
