@@ -161,6 +161,7 @@ Public Class FPartner
                     End If
                     rdr.Close()
                 End If
+                rdr.Close()
 
 
             End If
