@@ -509,8 +509,9 @@ Public Class FIndizieren
         ' on. sichern itself returns early when no partner data is entered.
         If cbSave.Checked Then sichern()
         ' Needs a full path in lbDokName, which is why the button stays disabled until a document
-        ' has been opened.
+        ' has been opened; the menu item is always there, so without a document nothing happens.
         wDokPfad = Path.GetDirectoryName(lbDokName.Text)
+        If wDokPfad = "" Then Exit Sub
 
         Dim i As Integer = -1
 

@@ -91,6 +91,8 @@ Public Class FIndizierenTests
         Dim f As FIndizieren = Indizieren()
         File.WriteAllText(Dok("d.pdf"), "d")
         File.WriteAllText(Dok("e.pdf"), "e")
+        f.NächstesDokumentToolStripMenuItem.PerformClick()
+        Assert.Equal("kein Dokument geladen", f.lbDokName.Text)
         f.lbDokName.Text = Dok("c.pdf")
         f.tbRGNr.Text = "R9"
         f.NächstesDokumentToolStripMenuItem.PerformClick()
