@@ -52,14 +52,9 @@ Partial Public Class FSuche
         sb = sb + "xref 0 9" + vbCrLf
         ' Object 0 heads the free list and always carries generation 65535.
         sb = sb + "0000000000 65535 f " + vbCrLf
-        sb = sb + Format(InStr(sb, vbCrLf & "1 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
-        sb = sb + Format(InStr(sb, vbCrLf & "2 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
-        sb = sb + Format(InStr(sb, vbCrLf & "3 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
-        sb = sb + Format(InStr(sb, vbCrLf & "4 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
-        sb = sb + Format(InStr(sb, vbCrLf & "5 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
-        sb = sb + Format(InStr(sb, vbCrLf & "6 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
-        sb = sb + Format(InStr(sb, vbCrLf & "7 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
-        sb = sb + Format(InStr(sb, vbCrLf & "8 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
+        For nr As Integer = 1 To 8
+            sb = sb + Format(InStr(sb, vbCrLf & nr & " 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
+        Next
         sb = sb + "trailer" + vbCrLf
         sb = sb + "<< /Size 9" + vbCrLf
         sb = sb + "/Info 7 0 R" + vbCrLf
@@ -119,16 +114,12 @@ Partial Public Class FSuche
         sb = sb + "endobj" + vbCrLf
         Dim s2 As Integer
         s2 = Len(sb)
-        ' Referenztabelle
+        ' Referenztabelle: each object starts right after the line break before "n 0 obj".
         sb = sb + "xref 0 8" + vbCrLf
         sb = sb + "0000000000 65535 f " + vbCrLf
-        sb = sb + Format(InStr(sb, vbCrLf & "1 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
-        sb = sb + Format(InStr(sb, vbCrLf & "2 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
-        sb = sb + Format(InStr(sb, vbCrLf & "3 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
-        sb = sb + Format(InStr(sb, vbCrLf & "4 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
-        sb = sb + Format(InStr(sb, vbCrLf & "5 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
-        sb = sb + Format(InStr(sb, vbCrLf & "6 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
-        sb = sb + Format(InStr(sb, vbCrLf & "7 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
+        For nr As Integer = 1 To 7
+            sb = sb + Format(InStr(sb, vbCrLf & nr & " 0 obj") + 1, "0000000000") + " 00000 n " + vbCrLf
+        Next
         ' Trailer
         sb = sb + "trailer" + vbCrLf
         sb = sb + "<< /Size 8" + vbCrLf
