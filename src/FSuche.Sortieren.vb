@@ -3,10 +3,6 @@ Option Explicit On
 Partial Public Class FSuche
     Inherits System.Windows.Forms.Form
 
-#Region "Fields"
-
-#End Region ' Fields    
-    
     ''' <summary>
     ''' Re-sorts the result rows by the clicked column and rebuilds the list with the same columns.
     ''' The column indices are derived from the check boxes and the search text, not from
@@ -18,25 +14,20 @@ Partial Public Class FSuche
         Dim zNachname, zVorname, zDatumDok, zDatumEing, zDatumBez, zDatumErl, zPerson As Integer
         Dim zKdNr, zLFNr, zBank, zRGNr, zBeleg, zPolice, zIKey As Integer
         Dim zSpalte As Integer
-        Dim suchbuch As SortedDictionary(Of String, Index)
+        Dim wertListe As SortedDictionary(Of String, Index)
         Dim nr As Int32
-        Dim eDatumE, eDatumK As String
         Dim pDatenObjekt As Index
         Dim sortListe As SortedDictionary(Of Int32, Index)
         Dim pDatenObjekt2 As Index
         Dim listItm As ListViewItem
         Dim wert As String
-        Dim zkey4 As Integer
-        Dim eZahlung As String
-        Dim ez As String
+        Dim zPersonNr As Integer
         Dim zAlias As Integer
-        Dim aState As Boolean
 
 
         ' A repeated click on the same column flips the order. A click on another column always
         ' starts with " ASC" below.
-        aState = wReihenfolge = "" Or wReihenfolge = " ASC"
-        If aState = True Then
+        If wReihenfolge = "" Or wReihenfolge = " ASC" Then
             wReihenfolge = " DESC"
         Else
             wReihenfolge = " ASC"
@@ -54,7 +45,7 @@ Partial Public Class FSuche
         zKdNr = -1 : zLFNr = -1 : zBank = -1
         zPolice = -1 : zBeleg = -1 : zRGNr = -1
         zAlias = -1 : zIKey = -1 : zPerson = -1
-        zkey4 = -1 : zSpalte = -1
+        zPersonNr = -1 : zSpalte = -1
 
         bnDossier.ForeColor = Color.Black
         My.Forms.FVorschau.WebBrowser1.Navigate("about:blank")
@@ -116,22 +107,17 @@ Partial Public Class FSuche
         zSpalte = zSpalte + 1
         zPerson = zSpalte
         zSpalte = zSpalte + 1
-        zkey4 = zSpalte
+        zPersonNr = zSpalte
 
         lv.View = View.Details
 
         ' Starting at 1000000000 gives every appended row number ten digits, so no two rows get
         ' the same key ("1" in row 12 and "11" in row 2 would both give "112").
         nr = 1000000000
-        suchbuch = New SortedDictionary(Of String, Index)
+        wertListe = New SortedDictionary(Of String, Index)
         For Each listItm In lv.Items
             nr = nr + 1
             wert = ""
-            ' This assumes dates shaped like dd.mm.yyyy and turns them into yyyymmdd, so text
-            ' order equals date order. Example: "07.03.2021" gives "20210307".
-            ez = Microsoft.VisualBasic.Right(listItm.SubItems(zDatumDok).Text, 4) _
-                & Mid(listItm.SubItems(zDatumDok).Text, 4, 2) _
-                & Microsoft.VisualBasic.Left(listItm.SubItems(zDatumDok).Text, 2)
             If (e.Column = zNachname) Then
                 ' The row number is appended so every row gets its own key.
                 ' Otherwise SortedDictionary.Add throws on the duplicate. Keys compare as text, so
@@ -142,25 +128,26 @@ Partial Public Class FSuche
                 wert = listItm.SubItems(zVorname).Text & nr
             End If
             If (e.Column = zDatumDok) Then
-                wert = ez & nr
+                ' This assumes dates shaped like dd.mm.yyyy and turns them into yyyymmdd, so text
+                ' order equals date order. Example: "07.03.2021" gives "20210307".
+                wert = Microsoft.VisualBasic.Right(listItm.SubItems(zDatumDok).Text, 4) _
+                    & Mid(listItm.SubItems(zDatumDok).Text, 4, 2) _
+                    & Microsoft.VisualBasic.Left(listItm.SubItems(zDatumDok).Text, 2) & nr
             End If
             If (e.Column = zDatumEing) Then
-                eDatumE = Microsoft.VisualBasic.Right(listItm.SubItems(zDatumEing).Text, 4) _
+                wert = Microsoft.VisualBasic.Right(listItm.SubItems(zDatumEing).Text, 4) _
                     & Mid(listItm.SubItems(zDatumEing).Text, 4, 2) _
-                    & Microsoft.VisualBasic.Left(listItm.SubItems(zDatumEing).Text, 2)
-                wert = eDatumE & nr
+                    & Microsoft.VisualBasic.Left(listItm.SubItems(zDatumEing).Text, 2) & nr
             End If
             If (e.Column = zDatumBez) Then
-                eZahlung = Microsoft.VisualBasic.Right(listItm.SubItems(zDatumBez).Text, 4) _
+                wert = Microsoft.VisualBasic.Right(listItm.SubItems(zDatumBez).Text, 4) _
                     & Mid(listItm.SubItems(zDatumBez).Text, 4, 2) _
-                    & Microsoft.VisualBasic.Left(listItm.SubItems(zDatumBez).Text, 2)
-                wert = eZahlung & nr
+                    & Microsoft.VisualBasic.Left(listItm.SubItems(zDatumBez).Text, 2) & nr
             End If
             If (e.Column = zDatumErl) Then
-                eDatumK = Microsoft.VisualBasic.Right(listItm.SubItems(zDatumErl).Text, 4) _
+                wert = Microsoft.VisualBasic.Right(listItm.SubItems(zDatumErl).Text, 4) _
                     & Mid(listItm.SubItems(zDatumErl).Text, 4, 2) _
-                    & Microsoft.VisualBasic.Left(listItm.SubItems(zDatumErl).Text, 2)
-                wert = eDatumK & nr
+                    & Microsoft.VisualBasic.Left(listItm.SubItems(zDatumErl).Text, 2) & nr
             End If
             If (e.Column = zKdNr) Then
                 wert = listItm.SubItems(zKdNr).Text & nr
@@ -189,8 +176,8 @@ Partial Public Class FSuche
             If (e.Column = zPerson) Then
                 wert = listItm.SubItems(zPerson).Text & nr
             End If
-            If (e.Column = zkey4) Then
-                wert = listItm.SubItems(zkey4).Text & nr
+            If (e.Column = zPersonNr) Then
+                wert = listItm.SubItems(zPersonNr).Text & nr
             End If
 
             pDatenObjekt = New Index()
@@ -212,10 +199,10 @@ Partial Public Class FSuche
                 If zRGNr >= 0 Then .RGNr = listItm.SubItems(zRGNr).Text
                 If zAlias >= 0 Then .Alias1 = listItm.SubItems(zAlias).Text
                 If zPerson >= 0 Then .Person = listItm.SubItems(zPerson).Text
-                If zkey4 >= 0 Then .PersonNr = listItm.SubItems(zkey4).Text
-                ' suchbuch enumerates its values in ascending key order, which is the ascending
+                If zPersonNr >= 0 Then .PersonNr = listItm.SubItems(zPersonNr).Text
+                ' wertListe enumerates its values in ascending key order, which is the ascending
                 ' sort order of the clicked column.
-                suchbuch.Add(wert, pDatenObjekt)
+                wertListe.Add(wert, pDatenObjekt)
             End With
         Next
         'die einzelnen Zeilen werden hintereinander in eine (temporäre) Tabelle übertragen
@@ -225,26 +212,9 @@ Partial Public Class FSuche
         ' the keys run 1 to Count.
         If wReihenfolge = " DESC" Then nr = lv.Items.Count()
         sortListe = New SortedDictionary(Of Int32, Index)
-        For Each eintrag As Index In suchbuch.Values
+        For Each eintrag As Index In wertListe.Values
             If wReihenfolge = " DESC" Then nr = nr - 1 Else nr = nr + 1
-            pDatenObjekt2 = New Index()
-            pDatenObjekt2.Vorname = eintrag.Vorname
-            pDatenObjekt2.Name = eintrag.Name
-            pDatenObjekt2.DatumDok = eintrag.DatumDok
-            pDatenObjekt2.DatumEing = eintrag.DatumEing
-            pDatenObjekt2.DatumBez = eintrag.DatumBez
-            pDatenObjekt2.DatumErl = eintrag.DatumErl
-            pDatenObjekt2.KundenNr = eintrag.KundenNr
-            pDatenObjekt2.LFNr = eintrag.LFNr
-            pDatenObjekt2.Bank = eintrag.Bank
-            pDatenObjekt2.Police = eintrag.Police
-            pDatenObjekt2.BelegNr = eintrag.BelegNr
-            pDatenObjekt2.RGNr = eintrag.RGNr
-            pDatenObjekt2.Alias1 = eintrag.Alias1
-            pDatenObjekt2.IKey = eintrag.IKey
-            pDatenObjekt2.Person = eintrag.Person
-            pDatenObjekt2.PersonNr = eintrag.PersonNr
-            sortListe.Add(nr, pDatenObjekt2)
+            sortListe.Add(nr, eintrag)
         Next
         ' Clear removes the columns as well as the rows, so every header is added again below.
         lv.Clear()
@@ -273,8 +243,7 @@ Partial Public Class FSuche
         lv.Columns.Add("Personen-Nr", 80)
         lv.View = View.Details
 
-        For Each indexer As Index In sortListe.Values()
-            pDatenObjekt2 = indexer
+        For Each pDatenObjekt2 In sortListe.Values()
             ' Items.Add fills column 0 and each SubItems.Add fills the next column. The sequence
             ' must match the headers added above.
             listItm = lv.Items.Add(pDatenObjekt2.Vorname)
