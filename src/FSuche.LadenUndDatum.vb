@@ -86,7 +86,7 @@ Partial Public Class FSuche
 
         ' An empty field skips all checks and keeps its colour, so red from an earlier failed
         ' entry stays.
-        If tbDatumvom.Text = "" Then GoTo lausch
+        If tbDatumvom.Text = "" Then GoTo fertig
         ' Any six characters are split as dd.mm.yy, e.g. 311224 becomes 31.12.24, before parsing.
         If Len(tbDatumvom.Text) = 6 Then
             tbDatumvom.Text = Microsoft.VisualBasic.Left(tbDatumvom.Text, 2) + "." + Mid(tbDatumvom.Text, 3, 2) + "." + Microsoft.VisualBasic.Right(tbDatumvom.Text, 2)
@@ -104,15 +104,15 @@ Partial Public Class FSuche
             tbDatumvom.Focus()
         Else
             ' Stored back in the culture's short date form, so later reads see one format.
-            tbDatumvom.Text = FormatDateTime(CDate(tbDatumvom.Text), DateFormat.ShortDate)
+            tbDatumvom.Text = FormatDateTime(dt, DateFormat.ShortDate)
         End If
 
-lausch:
+fertig:
     End Sub
 
     Private Sub tbDatumbis_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbDatumbis.Leave
         ' Same rules as tbDatumvom_Leave.
-        If tbDatumbis.Text = "" Then GoTo lausch
+        If tbDatumbis.Text = "" Then GoTo fertig
         If Len(tbDatumbis.Text) = 6 Then
             tbDatumbis.Text = Microsoft.VisualBasic.Left(tbDatumbis.Text, 2) + "." + Mid(tbDatumbis.Text, 3, 2) + "." + Microsoft.VisualBasic.Right(tbDatumbis.Text, 2)
         End If
@@ -123,15 +123,15 @@ lausch:
             tbDatumbis.BackColor = Color.Red
             tbDatumbis.Focus()
         Else
-            tbDatumbis.Text = FormatDateTime(CDate(tbDatumbis.Text), DateFormat.ShortDate)
+            tbDatumbis.Text = FormatDateTime(dt, DateFormat.ShortDate)
         End If
-lausch:
+fertig:
     End Sub
 
 
-    Private Sub tbbez_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbbezDat.Leave
+    Private Sub tbbezDat_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbbezDat.Leave
         ' Same rules as tbDatumvom_Leave.
-        If tbbezDat.Text = "" Then GoTo lausch
+        If tbbezDat.Text = "" Then GoTo fertig
         If Len(tbbezDat.Text) = 6 Then
             tbbezDat.Text = Microsoft.VisualBasic.Left(tbbezDat.Text, 2) + "." + Mid(tbbezDat.Text, 3, 2) + "." + Microsoft.VisualBasic.Right(tbbezDat.Text, 2)
         End If
@@ -142,8 +142,8 @@ lausch:
             tbbezDat.BackColor = Color.Red
             tbbezDat.Focus()
         Else
-            tbbezDat.Text = FormatDateTime(CDate(tbbezDat.Text), DateFormat.ShortDate)
+            tbbezDat.Text = FormatDateTime(dt, DateFormat.ShortDate)
         End If
-lausch:
+fertig:
     End Sub
 End Class

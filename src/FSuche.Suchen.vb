@@ -107,12 +107,12 @@ Partial Public Class FSuche
 
         While rd.Read
             Dim bWert As Boolean = False
-            Dim bWert1 As Boolean = False
-            Dim bWert2 As Boolean = False
-            Dim bWert3 As Boolean = False
-            Dim bWert4 As Boolean = False
-            Dim bWert5 As Boolean = False
-            Dim bWert6 As Boolean = False
+            Dim bPerson As Boolean = False
+            Dim bNummer As Boolean = False
+            Dim bDatum As Boolean = False
+            Dim bPfadName As Boolean = False
+            Dim bDokArt As Boolean = False
+            Dim bZusatzText As Boolean = False
 
             'Suche nach Partner
             Dim pa As String = rd.GetValue(1) & " " & rd.GetValue(2) & " " & rd.GetValue(7)
@@ -129,167 +129,167 @@ Partial Public Class FSuche
                 End If
             End If
 
-            If tbPerson.Text = "" Then bWert1 = True
+            If tbPerson.Text = "" Then bPerson = True
             ' Person names are matched by prefix, ignoring case.
             If tbPerson.Text <> "" And UCase(Strings.Left(rd.GetValue(12), Len(tbPerson.Text))) = UCase(tbPerson.Text) Then
-                bWert1 = True
+                bPerson = True
             End If
 
             ' With no number box checked, every row passes. Checked boxes are combined with OR.
             ' With an empty number field, a checked box only needs its column to be non-empty.
             ' Number prefixes are compared with their case intact.
-            If Not cbNrAlle.Checked And Not cbPersonNr.Checked And Not cbBankkonto.Checked And Not cbNrKD.Checked And Not cbLF.Checked And Not cbVersPol.Checked And Not cbBeleg.Checked And Not cbRG.Checked Then bWert2 = True
+            If Not cbNrAlle.Checked And Not cbPersonNr.Checked And Not cbBankkonto.Checked And Not cbNrKD.Checked And Not cbLF.Checked And Not cbVersPol.Checked And Not cbBeleg.Checked And Not cbRG.Checked Then bNummer = True
             If cbBankkonto.Checked Then
-                If tbNr.Text = "" And rd.GetValue(10) <> "" Then bWert2 = True
+                If tbNr.Text = "" And rd.GetValue(10) <> "" Then bNummer = True
                 If tbNr.Text <> "" And Strings.Left(rd.GetValue(10), Len(tbNr.Text)) = tbNr.Text Then
-                    bWert2 = True
+                    bNummer = True
                 End If
             End If
             If cbPersonNr.Checked Then
-                If tbNr.Text = "" And rd.GetValue(13) <> "" Then bWert2 = True
+                If tbNr.Text = "" And rd.GetValue(13) <> "" Then bNummer = True
                 If tbNr.Text <> "" And Strings.Left(rd.GetValue(13), Len(tbNr.Text)) = tbNr.Text Then
-                    bWert2 = True
+                    bNummer = True
                 End If
             End If
             If cbNrKD.Checked Then
-                If tbNr.Text = "" And rd.GetValue(8) <> "" Then bWert2 = True
+                If tbNr.Text = "" And rd.GetValue(8) <> "" Then bNummer = True
                 If tbNr.Text <> "" And Strings.Left(rd.GetValue(8), Len(tbNr.Text)) = tbNr.Text Then
-                    bWert2 = True
+                    bNummer = True
                 End If
             End If
             If cbLF.Checked Then
-                If tbNr.Text = "" And rd.GetValue(9) <> "" Then bWert2 = True
+                If tbNr.Text = "" And rd.GetValue(9) <> "" Then bNummer = True
                 If tbNr.Text <> "" And Strings.Left(rd.GetValue(9), Len(tbNr.Text)) = tbNr.Text Then
-                    bWert2 = True
+                    bNummer = True
                 End If
             End If
             If cbVersPol.Checked Then
-                If tbNr.Text = "" And rd.GetValue(11) <> "" Then bWert2 = True
+                If tbNr.Text = "" And rd.GetValue(11) <> "" Then bNummer = True
                 If tbNr.Text <> "" And Strings.Left(rd.GetValue(11), Len(tbNr.Text)) = tbNr.Text Then
-                    bWert2 = True
+                    bNummer = True
                 End If
             End If
             If cbBeleg.Checked Then
-                If tbNr.Text = "" And rd.GetValue(16) <> "" Then bWert2 = True
+                If tbNr.Text = "" And rd.GetValue(16) <> "" Then bNummer = True
                 If tbNr.Text <> "" And Strings.Left(rd.GetValue(16), Len(tbNr.Text)) = tbNr.Text Then
-                    bWert2 = True
+                    bNummer = True
                 End If
             End If
             If cbRG.Checked Then
-                If tbNr.Text = "" And rd.GetValue(17) <> "" Then bWert2 = True
+                If tbNr.Text = "" And rd.GetValue(17) <> "" Then bNummer = True
                 If tbNr.Text <> "" And Strings.Left(rd.GetValue(17), Len(tbNr.Text)) = tbNr.Text Then
-                    bWert2 = True
+                    bNummer = True
                 End If
             End If
 
             ' With no date box checked, the date filter passes every row.
-            If Not cbDatumAlle.Checked And Not cbDatumDok.Checked And Not cbDatumEing.Checked And Not cbDatumErl.Checked And Not cbDatumZlg.Checked Then bWert3 = True
-            Dim datv As String = "99991231"
-            Dim datm As String = ""
+            If Not cbDatumAlle.Checked And Not cbDatumDok.Checked And Not cbDatumEing.Checked And Not cbDatumErl.Checked And Not cbDatumZlg.Checked Then bDatum = True
+            Dim datBis As String = "99991231"
+            Dim datVom As String = ""
             ' Turns a date typed as dd.mm.yyyy into yyyymmdd so that plain string comparison
             ' follows the calendar, e.g. "05.03.2021" becomes "20210305". An empty "from" field
-            ' leaves datm as "", which sorts before every date, so there is no lower bound.
-            If tbDatumvom.Text <> "" Then datm = Strings.Right(tbDatumvom.Text, 4) & Mid(tbDatumvom.Text, 4, 2) & Strings.Left(tbDatumvom.Text, 2)
+            ' leaves datVom as "", which sorts before every date, so there is no lower bound.
+            If tbDatumvom.Text <> "" Then datVom = Strings.Right(tbDatumvom.Text, 4) & Mid(tbDatumvom.Text, 4, 2) & Strings.Left(tbDatumvom.Text, 2)
             ' Without an upper date, "99991231" is the bound, which every converted date sorts at
             ' or below.
-            If tbDatumbis.Text <> "" Then datv = Strings.Right(tbDatumbis.Text, 4) & Mid(tbDatumbis.Text, 4, 2) & Strings.Left(tbDatumbis.Text, 2)
-            Dim ddd1 As String
+            If tbDatumbis.Text <> "" Then datBis = Strings.Right(tbDatumbis.Text, 4) & Mid(tbDatumbis.Text, 4, 2) & Strings.Left(tbDatumbis.Text, 2)
+            Dim datIndex As String
             If cbDatumDok.Checked Then
                 ' Each checked date column is tested on its own and any one inside the range lets
                 ' the row pass. Index dates are converted the same way as the input fields.
-                ddd1 = Strings.Right(rd.GetValue(18), 4) & Mid(rd.GetValue(18), 4, 2) & Strings.Left(rd.GetValue(18), 2)
-                If datm <= ddd1 And datv >= ddd1 Then bWert3 = True
+                datIndex = Strings.Right(rd.GetValue(18), 4) & Mid(rd.GetValue(18), 4, 2) & Strings.Left(rd.GetValue(18), 2)
+                If datVom <= datIndex And datBis >= datIndex Then bDatum = True
             End If
             If cbDatumEing.Checked Then
-                ddd1 = Strings.Right(rd.GetValue(19), 4) & Mid(rd.GetValue(19), 4, 2) & Strings.Left(rd.GetValue(19), 2)
-                If datm <= ddd1 And datv >= ddd1 Then bWert3 = True
+                datIndex = Strings.Right(rd.GetValue(19), 4) & Mid(rd.GetValue(19), 4, 2) & Strings.Left(rd.GetValue(19), 2)
+                If datVom <= datIndex And datBis >= datIndex Then bDatum = True
             End If
             If cbDatumZlg.Checked Then
-                ddd1 = Strings.Right(rd.GetValue(20), 4) & Mid(rd.GetValue(20), 4, 2) & Strings.Left(rd.GetValue(20), 2)
-                If datm <= ddd1 And datv >= ddd1 Then bWert3 = True
+                datIndex = Strings.Right(rd.GetValue(20), 4) & Mid(rd.GetValue(20), 4, 2) & Strings.Left(rd.GetValue(20), 2)
+                If datVom <= datIndex And datBis >= datIndex Then bDatum = True
             End If
             If cbDatumErl.Checked Then
-                ddd1 = Strings.Right(rd.GetValue(21), 4) & Mid(rd.GetValue(21), 4, 2) & Strings.Left(rd.GetValue(21), 2)
-                If datm <= ddd1 And datv >= ddd1 Then bWert3 = True
+                datIndex = Strings.Right(rd.GetValue(21), 4) & Mid(rd.GetValue(21), 4, 2) & Strings.Left(rd.GetValue(21), 2)
+                If datVom <= datIndex And datBis >= datIndex Then bDatum = True
             End If
 
             'Path,Name
             Dim pad As String = ""
             Dim dna As String = ""
-            If cbDokPfad.Text = "" And tbDokName.Text = "" Then bWert4 = True
+            If cbDokPfad.Text = "" And tbDokName.Text = "" Then bPfadName = True
             ' Path and file name are read only when a path or name filter is set.
-            If Not bWert4 Then
+            If Not bPfadName Then
                 pad = Path.GetDirectoryName(rd.GetValue(0))
                 dna = UCase(Path.GetFileName(rd.GetValue(0)))
             End If
             ' The path prefix is compared with its case intact; the file name is compared in upper
             ' case.
             If cbDokPfad.Text <> "" And Strings.Left(pad, Len(cbDokPfad.Text)) = cbDokPfad.Text Then
-                If tbDokName.Text = "" Then bWert4 = True
+                If tbDokName.Text = "" Then bPfadName = True
                 If tbDokName.Text <> "" Then
                     If Strings.Right(tbDokName.Text, 1) = "*" Then
                         ' A name ending in "*" keeps every file name that sorts at or after the
                         ' prefix, not only names starting with it. "B*" keeps "BRIEF.PDF" and also
                         ' "ZETTEL.PDF".
-                        If dna >= Strings.Left(UCase(tbDokName.Text), Len(tbDokName.Text) - 1) Then bWert4 = True
+                        If dna >= Strings.Left(UCase(tbDokName.Text), Len(tbDokName.Text) - 1) Then bPfadName = True
                     Else
-                        If Strings.Left(dna, Len(tbDokName.Text)) = UCase(tbDokName.Text) Then bWert4 = True
+                        If Strings.Left(dna, Len(tbDokName.Text)) = UCase(tbDokName.Text) Then bPfadName = True
                     End If
                 End If
             End If
             If cbDokPfad.Text = "" And tbDokName.Text <> "" Then
                 If Strings.Right(tbDokName.Text, 1) = "*" Then
-                    If dna >= Strings.Left(UCase(tbDokName.Text), Len(tbDokName.Text) - 1) Then bWert4 = True
+                    If dna >= Strings.Left(UCase(tbDokName.Text), Len(tbDokName.Text) - 1) Then bPfadName = True
                 Else
-                    If Strings.Left(dna, Len(tbDokName.Text)) = UCase(tbDokName.Text) Then bWert4 = True
+                    If Strings.Left(dna, Len(tbDokName.Text)) = UCase(tbDokName.Text) Then bPfadName = True
                 End If
             End If
 
             'Dok.Art
-            If tbDokArtG.Text = "" And tbDokArtNr.Text = "" And tbDokArtBez.Text = "" Then bWert5 = True
-            If tbDokArtG.Text <> "" And tbDokArtNr.Text = "" And Strings.Left(rd.GetValue(14), Len(tbDokArtG.Text)) = tbDokArtG.Text Then bWert5 = True
+            If tbDokArtG.Text = "" And tbDokArtNr.Text = "" And tbDokArtBez.Text = "" Then bDokArt = True
+            If tbDokArtG.Text <> "" And tbDokArtNr.Text = "" And Strings.Left(rd.GetValue(14), Len(tbDokArtG.Text)) = tbDokArtG.Text Then bDokArt = True
             If tbDokArtG.Text <> "" And tbDokArtNr.Text <> "" Then
-                If rd.GetValue(14) = tbDokArtG.Text And rd.GetValue(15) = tbDokArtNr.Text Then bWert5 = True
+                If rd.GetValue(14) = tbDokArtG.Text And rd.GetValue(15) = tbDokArtNr.Text Then bDokArt = True
             End If
             ' The description is searched only when group and number are both empty.
             If tbDokArtG.Text = "" And tbDokArtNr.Text = "" And tbDokArtBez.Text <> "" Then
                 If AlleDokArt.ContainsKey(rd.GetValue(14) & rd.GetValue(15)) = True Then
                     Dim d As String = AlleDokArt(rd.GetValue(14) & rd.GetValue(15)).Bez
-                    If Strings.Left(d, Len(tbDokArtBez.Text)) = tbDokArtBez.Text Then bWert5 = True
+                    If Strings.Left(d, Len(tbDokArtBez.Text)) = tbDokArtBez.Text Then bDokArt = True
                 End If
             End If
 
             'ZusatzText
             Dim sTxt As String = ""
-            If tbzuSuch.Text = "" Then bWert6 = True
+            If tbzuSuch.Text = "" Then bZusatzText = True
             ' When several text columns match, the last one (23 to 27) is the text shown in the
             ' list.
             If tbzuSuch.Text <> "" And UCase(rd.GetValue(23)).Contains(UCase(tbzuSuch.Text)) Then
-                bWert6 = True
+                bZusatzText = True
                 sTxt = rd.GetValue(23)
             End If
             If tbzuSuch.Text <> "" And UCase(rd.GetValue(24)).Contains(UCase(tbzuSuch.Text)) Then
-                bWert6 = True
+                bZusatzText = True
                 sTxt = rd.GetValue(24)
             End If
             If tbzuSuch.Text <> "" And UCase(rd.GetValue(25)).Contains(UCase(tbzuSuch.Text)) Then
-                bWert6 = True
+                bZusatzText = True
                 sTxt = rd.GetValue(25)
             End If
             If tbzuSuch.Text <> "" And UCase(rd.GetValue(26)).Contains(UCase(tbzuSuch.Text)) Then
-                bWert6 = True
+                bZusatzText = True
                 sTxt = rd.GetValue(26)
             End If
             If tbzuSuch.Text <> "" And UCase(rd.GetValue(27)).Contains(UCase(tbzuSuch.Text)) Then
-                bWert6 = True
+                bZusatzText = True
                 sTxt = rd.GetValue(27)
             End If
 
             ' Unbezahlt
-            Dim bId28 As Boolean = False
-            If cbUnbez.Checked = False Then bId28 = True
+            Dim bUnbez As Boolean = False
+            If cbUnbez.Checked = False Then bUnbez = True
             ' With "unpaid" checked, only rows whose column 28 is True pass.
-            If cbUnbez.Checked = True And rd.GetValue(28) = True Then bId28 = True
+            If cbUnbez.Checked = True And rd.GetValue(28) = True Then bUnbez = True
 
             nNr = nNr + 1
 
@@ -297,7 +297,7 @@ Partial Public Class FSuche
             ' no further row is added.
             If Not wLicOK And nTreffer >= 20 Then bWert = False
 
-            If bWert And bWert2 And bWert3 And bWert1 And bWert4 And bWert5 And bWert6 And bId28 Then
+            If bWert And bNummer And bDatum And bPerson And bPfadName And bDokArt And bZusatzText And bUnbez Then
                 nTreffer = nTreffer + 1
                 Dim sDokArt As String = ""
                 If AlleDokArt.ContainsKey(rd.GetValue(14) & rd.GetValue(15)) = True Then
