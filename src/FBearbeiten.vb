@@ -159,8 +159,8 @@ Public Class FBearbeiten
         Dim SF As Integer
         Dim Spalte As Integer
         Dim Item As ListViewItem
-        Dim Dat, P1, P2, P3, P4, P5 As String
-        Dim DocA, DocD As String
+        Dim freierText, DokKey, inAFach, Termin, Status, Wert As String
+        Dim HeuteSort, TerminSort As String
         Dim DK As Integer
         ' Clear removes columns as well as items, so the columns are added again below.
         lvB.Clear()
@@ -180,7 +180,7 @@ Public Class FBearbeiten
         lvT.Columns.Add("Status", 200)
         lvB.Columns.Add("freier Text", 1000)
         lvT.Columns.Add("freier Text", 1000)
-        ' Zero-width column that holds P1. bnMut, the preview and the sort handlers all read it as
+        ' Zero-width column that holds DokKey. bnMut, the preview and the sort handlers all read it as
         ' the last column, so it must stay last.
         lvB.Columns.Add("", 0)
         lvT.Columns.Add("", 0)
@@ -195,16 +195,16 @@ Public Class FBearbeiten
         Brdr = BBf.ExecuteReader
         Item = Nothing
         Do While Brdr.Read
-            ' P1 is the key used for Idx. It is also stored in the hidden column and later opened
+            ' DokKey is the key used for Idx. It is also stored in the hidden column and later opened
             ' as the preview path.
-            P1 = Brdr.GetValue(0) 'Dokpfad
-            P2 = Brdr.GetValue(1) 'Dokdatum
-            P3 = Brdr.GetValue(2) 'Termin drin
-            P4 = Brdr.GetValue(3) 'freie Texte
-            Dat = Brdr.GetValue(4) ' IKey
+            DokKey = Brdr.GetValue(0) 'Dokpfad
+            inAFach = Brdr.GetValue(1)
+            Termin = Brdr.GetValue(2) 'Termin drin
+            Status = Brdr.GetValue(3)
+            freierText = Brdr.GetValue(4)
             Bf.CommandText = "Select * from Idx where IKey = @Key"
             Bf.Parameters.Clear()
-            Bf.Parameters.AddWithValue("@Key", P1)
+            Bf.Parameters.AddWithValue("@Key", DokKey)
             rdr = Bf.ExecuteReader
             If rdr.Read Then
                 For DK = 1 To 24
@@ -212,95 +212,95 @@ Public Class FBearbeiten
                     ' Chars 3-4 give the field number, e.g. "0302100Name" gives 2. The field
                     ' number picks which Idx or Vorrat value fills this column.
                     SF = Val(Mid(lvSort(DK), 3, 2))
-                    P5 = ""
-                    If SF = 1 Then P5 = rdr.GetValue(1) & " " & rdr.GetValue(2) & " " & rdr.GetValue(7) 'Partner
-                    If SF = 2 Then P5 = rdr.GetValue(1) 'Name
-                    If SF = 3 Then P5 = rdr.GetValue(2) 'Vorname
+                    Wert = ""
+                    If SF = 1 Then Wert = rdr.GetValue(1) & " " & rdr.GetValue(2) & " " & rdr.GetValue(7) 'Partner
+                    If SF = 2 Then Wert = rdr.GetValue(1) 'Name
+                    If SF = 3 Then Wert = rdr.GetValue(2) 'Vorname
                     If SF = 4 Then
                         ' Street, number and addition are joined with a space, and empty parts are
                         ' left out.
-                        If rdr.GetValue(3) <> "" Then P5 = P5 + rdr.GetValue(3) + " " 'Strasse
-                        If rdr.GetValue(4) <> "" Then P5 = P5 + rdr.GetValue(4) + " " 'Nr
-                        If rdr.GetValue(5) <> "" Then P5 = P5 + rdr.GetValue(5) 'Zusatz
+                        If rdr.GetValue(3) <> "" Then Wert = Wert + rdr.GetValue(3) + " " 'Strasse
+                        If rdr.GetValue(4) <> "" Then Wert = Wert + rdr.GetValue(4) + " " 'Nr
+                        If rdr.GetValue(5) <> "" Then Wert = Wert + rdr.GetValue(5) 'Zusatz
                     End If
-                    If SF = 5 Then P5 = rdr.GetValue(6) 'PLZ
-                    If SF = 6 Then P5 = rdr.GetValue(7) 'Ort
-                    If SF = 7 Then P5 = rdr.GetValue(8) 'KdNr
-                    If SF = 8 Then P5 = rdr.GetValue(9) 'LFNr
-                    If SF = 9 Then P5 = rdr.GetValue(10) 'Bankkonto
-                    If SF = 10 Then P5 = rdr.GetValue(11) 'Police
-                    If SF = 11 Then P5 = rdr.GetValue(12) 'Person
-                    If SF = 12 Then P5 = rdr.GetValue(13) 'PersonNr
-                    If SF = 13 Then P5 = Path.GetDirectoryName(rdr.GetValue(0)) 'DokPfad
-                    If SF = 14 Then P5 = Path.GetFileName(rdr.GetValue(0)) 'Dokname
+                    If SF = 5 Then Wert = rdr.GetValue(6) 'PLZ
+                    If SF = 6 Then Wert = rdr.GetValue(7) 'Ort
+                    If SF = 7 Then Wert = rdr.GetValue(8) 'KdNr
+                    If SF = 8 Then Wert = rdr.GetValue(9) 'LFNr
+                    If SF = 9 Then Wert = rdr.GetValue(10) 'Bankkonto
+                    If SF = 10 Then Wert = rdr.GetValue(11) 'Police
+                    If SF = 11 Then Wert = rdr.GetValue(12) 'Person
+                    If SF = 12 Then Wert = rdr.GetValue(13) 'PersonNr
+                    If SF = 13 Then Wert = Path.GetDirectoryName(rdr.GetValue(0)) 'DokPfad
+                    If SF = 14 Then Wert = Path.GetFileName(rdr.GetValue(0)) 'Dokname
                     ' The DokArt key is Idx column 14 followed by column 15. If no DokArt row
                     ' matches, the concatenated key itself is shown.
                     If SF = 15 Then
-                        P5 = rdr.GetValue(14) & rdr.GetValue(15)
+                        Wert = rdr.GetValue(14) & rdr.GetValue(15)
                         Bf.CommandText = "Select * from DokArt where DKey = @Key"
                         Bf.Parameters.Clear()
-                        Bf.Parameters.AddWithValue("@Key", P5)
+                        Bf.Parameters.AddWithValue("@Key", Wert)
                         rdr.Close()
                         rdr = Bf.ExecuteReader
                         If rdr.Read Then
-                            P5 = rdr.GetValue(3)
+                            Wert = rdr.GetValue(3)
                         End If
                         rdr.Close()
                         ' The DokArt query replaced rdr, so Idx is read again. Fields 16 and later
                         ' in this same row must come from Idx, not DokArt.
                         Bf.CommandText = "Select * from Idx where IKey = @Key"
                         Bf.Parameters.Clear()
-                        Bf.Parameters.AddWithValue("@Key", P1)
+                        Bf.Parameters.AddWithValue("@Key", DokKey)
                         rdr = Bf.ExecuteReader
                         rdr.Read()
                     End If 'Dokart
-                    If SF = 16 Then P5 = rdr.GetValue(16) 'Beleg
-                    If SF = 17 Then P5 = rdr.GetValue(17) 'RGNr
+                    If SF = 16 Then Wert = rdr.GetValue(16) 'Beleg
+                    If SF = 17 Then Wert = rdr.GetValue(17) 'RGNr
                     If SF = 18 Then
-                        If rdr.GetValue(23) <> "" Then P5 = P5 + rdr.GetValue(23) + " " 'Alias
-                        If rdr.GetValue(24) <> "" Then P5 = P5 + rdr.GetValue(24) + " " 'Alias
-                        If rdr.GetValue(25) <> "" Then P5 = P5 + rdr.GetValue(25) + " " 'Alias
-                        If rdr.GetValue(26) <> "" Then P5 = P5 + rdr.GetValue(26) + " " 'Alias
-                        If rdr.GetValue(27) <> "" Then P5 = P5 + rdr.GetValue(27) 'Alias
+                        If rdr.GetValue(23) <> "" Then Wert = Wert + rdr.GetValue(23) + " " 'Alias
+                        If rdr.GetValue(24) <> "" Then Wert = Wert + rdr.GetValue(24) + " " 'Alias
+                        If rdr.GetValue(25) <> "" Then Wert = Wert + rdr.GetValue(25) + " " 'Alias
+                        If rdr.GetValue(26) <> "" Then Wert = Wert + rdr.GetValue(26) + " " 'Alias
+                        If rdr.GetValue(27) <> "" Then Wert = Wert + rdr.GetValue(27) 'Alias
                     End If
-                    If SF = 19 Then P5 = rdr.GetValue(18) 'DokDat
-                    If SF = 20 Then P5 = rdr.GetValue(19) 'EingDat
-                    If SF = 21 Then P5 = rdr.GetValue(20) 'ZlgDat
-                    If SF = 22 Then P5 = rdr.GetValue(21) 'ErlDat
+                    If SF = 19 Then Wert = rdr.GetValue(18) 'DokDat
+                    If SF = 20 Then Wert = rdr.GetValue(19) 'EingDat
+                    If SF = 21 Then Wert = rdr.GetValue(20) 'ZlgDat
+                    If SF = 22 Then Wert = rdr.GetValue(21) 'ErlDat
                     ' Fields 23 and 24 come from the Vorrat row, not from Idx.
-                    If SF = 23 Then P5 = P2 'im Bearbeitungsfach seit
-                    If SF = 24 Then P5 = P3 'Termin
+                    If SF = 23 Then Wert = inAFach 'im Bearbeitungsfach seit
+                    If SF = 24 Then Wert = Termin 'Termin
                     ' This assumes the short date format is dd.mm.yyyy and rearranges it to
                     ' yyyymmdd, so that plain string comparison follows calendar order.
-                    DocA = Strings.Right(FormatDateTime(Now, DateFormat.ShortDate), 4) & Mid(FormatDateTime(Now, DateFormat.ShortDate), 4, 2) & Strings.Left(FormatDateTime(Now, DateFormat.ShortDate), 2)
+                    HeuteSort = Strings.Right(FormatDateTime(Now, DateFormat.ShortDate), 4) & Mid(FormatDateTime(Now, DateFormat.ShortDate), 4, 2) & Strings.Left(FormatDateTime(Now, DateFormat.ShortDate), 2)
                     ' The Termin is rearranged the same way. An empty Termin gives "", which
                     ' compares as less than or equal to today, so such rows count as due.
-                    DocD = Strings.Right(P3, 4) & Mid(P3, 4, 2) & Strings.Left(P3, 2)
+                    TerminSort = Strings.Right(Termin, 4) & Mid(Termin, 4, 2) & Strings.Left(Termin, 2)
 
                     ' Only the first column decides which list the row goes to. Later columns are
                     ' appended to the same Item.
-                    If DocD <= DocA Then
+                    If TerminSort <= HeuteSort Then
                         If DK = 1 Then
-                            Item = lvB.Items.Add(P5)
+                            Item = lvB.Items.Add(Wert)
                         End If
                     End If
-                    If DocD > DocA Then
+                    If TerminSort > HeuteSort Then
                         If DK = 1 Then
-                            Item = lvT.Items.Add(P5)
+                            Item = lvT.Items.Add(Wert)
                         End If
                     End If
 
                     ' Item is always set here, because DK = 1 always creates it in one of the two
                     ' lists.
                     If DK > 1 Then
-                        Item.SubItems.Add(P5)
+                        Item.SubItems.Add(Wert)
                     End If
                 Next DK
-                ' These three follow the chosen columns in the same order as the fixed headers. P1
+                ' These three follow the chosen columns in the same order as the fixed headers. DokKey
                 ' lands in the zero-width column.
-                Item.SubItems.Add(P4) 'freie Text
-                Item.SubItems.Add(Dat) 'im Termin seit
-                Item.SubItems.Add(P1) 'IKey
+                Item.SubItems.Add(Status)
+                Item.SubItems.Add(freierText)
+                Item.SubItems.Add(DokKey) 'IKey
             End If
             rdr.Close()
         Loop
@@ -366,9 +366,9 @@ Public Class FBearbeiten
                 ' lvSort is built.
                 BBf.CommandText = "Insert into Ansicht (Partner, Name, Vorname, Adresse, PLZ, Ort, KDNr, LFNr, Bank, Police, "
                 BBf.CommandText = BBf.CommandText & "Person, PersonNr, DokPfad, DokName, DokArt, Beleg, RGNr, Alias, DokDat, EinDat, ZlgDat, ErlDat, inAFach, Termin) values ("
-                BBf.CommandText = BBf.CommandText & "@R1, @R2, @R3, @R4, @R5, @R6, @R7, @R8, @R9, @R10, @R11, @R12, "
+                BBf.CommandText = BBf.CommandText & "@Zeile, @R2, @R3, @R4, @R5, @R6, @R7, @R8, @R9, @R10, @R11, @R12, "
                 BBf.CommandText = BBf.CommandText & "@R13, @R14, @R15, @R16, @R17, @R18, @R19, @R20, @R21, @R22, @R23, @R24)"
-                BBf.Parameters.AddWithValue("@R1", tbR1.Text)
+                BBf.Parameters.AddWithValue("@Zeile", tbR1.Text)
                 BBf.Parameters.AddWithValue("@R2", tbR2.Text)
                 BBf.Parameters.AddWithValue("@R3", tbR3.Text)
                 BBf.Parameters.AddWithValue("@R4", tbR4.Text)
@@ -437,25 +437,25 @@ Public Class FBearbeiten
     ''' Anzeige does it.
     ''' </summary>
     Private Sub bnMut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnMut.Click
-        Dim A As String
-        Dim B As String
+        Dim DokKey As String
+        Dim DKey As String
         If lvB.SelectedItems.Count = 1 Then
             FAVmut.Close() ' so that its Load reads the new entry
             Dim X As ListViewItem = lvB.SelectedItems(0)
             ' The last column is the zero-width key column.
-            A = X.SubItems(lvB.Columns.Count - 1).Text
+            DokKey = X.SubItems(lvB.Columns.Count - 1).Text
             Bf.CommandText = "Select * from Idx where IKey = @Key"
             Bf.Parameters.Clear()
-            Bf.Parameters.AddWithValue("@Key", A)
+            Bf.Parameters.AddWithValue("@Key", DokKey)
             rdr = Bf.ExecuteReader
             If rdr.Read Then
                 FAVmut.lbPartner.Text = rdr.GetValue(1) & " " & rdr.GetValue(2) & " " & rdr.GetValue(7) 'Partner
-                FAVmut.lbDateiname.Text = A  'Dateiname
+                FAVmut.lbDateiname.Text = DokKey  'Dateiname
                 ' The DokArt key is Idx column 14 followed by column 15, as in Anzeige.
-                B = rdr.GetValue(14) & rdr.GetValue(15)
+                DKey = rdr.GetValue(14) & rdr.GetValue(15)
                 Bf.CommandText = "Select * from DokArt where DKey = @Key"
                 Bf.Parameters.Clear()
-                Bf.Parameters.AddWithValue("@Key", B)
+                Bf.Parameters.AddWithValue("@Key", DKey)
                 rdr.Close()
                 rdr = Bf.ExecuteReader
                 If rdr.Read Then
@@ -472,18 +472,18 @@ Public Class FBearbeiten
         If lvT.SelectedItems.Count = 1 Then
             FAVmut.Close() ' so that its Load reads the new entry
             Dim X As ListViewItem = lvT.SelectedItems(0)
-            B = X.SubItems(lvT.Columns.Count - 1).Text
+            DokKey = X.SubItems(lvT.Columns.Count - 1).Text
             Bf.CommandText = "Select * from Idx where IKey = @Key"
             Bf.Parameters.Clear()
-            Bf.Parameters.AddWithValue("@Key", B)
+            Bf.Parameters.AddWithValue("@Key", DokKey)
             rdr = Bf.ExecuteReader
             If rdr.Read Then
                 FAVmut.lbPartner.Text = rdr.GetValue(1) & " " & rdr.GetValue(2) & " " & rdr.GetValue(7) 'Partner
-                FAVmut.lbDateiname.Text = B  'Dateiname
-                A = rdr.GetValue(14) & rdr.GetValue(15)
+                FAVmut.lbDateiname.Text = DokKey  'Dateiname
+                DKey = rdr.GetValue(14) & rdr.GetValue(15)
                 Bf.CommandText = "Select * from DokArt where DKey = @Key"
                 Bf.Parameters.Clear()
-                Bf.Parameters.AddWithValue("@Key", A)
+                Bf.Parameters.AddWithValue("@Key", DKey)
                 rdr.Close()
                 rdr = Bf.ExecuteReader
                 If rdr.Read Then
@@ -577,11 +577,11 @@ Public Class FBearbeiten
                 ' Dates become yyyymmdd plus the running number, so they sort in calendar order.
                 X = Strings.Right(Item.SubItems.Item(wCol).Text, 4) + Mid(Item.SubItems.Item(wCol).Text, 4, 2) + Strings.Left(Item.SubItems.Item(wCol).Text, 2) + Strings.Right("0000000000" & LX, 10) 'LV Eintrag + LFNR
             End If
-            Dim R1 As New Index
+            Dim Zeile As New Index
             ' Only the hidden key is carried over. Every other value is read again from the
             ' database.
-            R1.IKey = Item.SubItems(lvB.Columns.Count - 1).Text 'IKey
-            SortDict.Add(X, R1)
+            Zeile.IKey = Item.SubItems(lvB.Columns.Count - 1).Text 'IKey
+            SortDict.Add(X, Zeile)
         Next
 
         'Temp Dictionary in Ziel-dictionary sortiert kopieren **********
@@ -596,9 +596,7 @@ Public Class FBearbeiten
             Else
                 LX = LX + 1
             End If
-            Dim R2 As New Index
-            R2.IKey = Element.IKey
-            SortDictSecond.Add(LX, R2)
+            SortDictSecond.Add(LX, Element)
         Next
 
         'sortiertes Dictionary auslesen und in ListView eintragen ********
@@ -622,14 +620,14 @@ Public Class FBearbeiten
         If Vrb.State = ConnectionState.Closed Then Vrb.Open()
 
 
-        Dim P1, P2, P3, P4, P5 As String
+        Dim DokKey, inAFach, Termin, Status, Wert As String
         Dim DK As Integer
 
         For Each Element In SortDictSecond.Values
             'Data eintragen
             Item = Nothing
 
-            ' Vorrat is matched on VKey using the value from the hidden column, which is the P1
+            ' Vorrat is matched on VKey using the value from the hidden column, which is the DokKey
             ' stored by Anzeige.
             BBf.CommandText = "Select * from Vorrat where VKey = @Key"
             BBf.Parameters.Clear()
@@ -637,83 +635,83 @@ Public Class FBearbeiten
             Brdr = BBf.ExecuteReader
             BBf.Parameters.Clear()
             If Brdr.Read Then
-                P1 = Brdr.GetValue(0)
-                P2 = Brdr.GetValue(1)
-                P3 = Brdr.GetValue(2)
-                P4 = Brdr.GetValue(3)
-                Dim Dat As String = Brdr.GetValue(4)
+                DokKey = Brdr.GetValue(0)
+                inAFach = Brdr.GetValue(1)
+                Termin = Brdr.GetValue(2)
+                Status = Brdr.GetValue(3)
+                Dim freierText As String = Brdr.GetValue(4)
                 Bf.CommandText = "Select * from Idx where IKey = @Key"
                 Bf.Parameters.Clear()
-                Bf.Parameters.AddWithValue("@Key", P1)
+                Bf.Parameters.AddWithValue("@Key", DokKey)
                 rdr = Bf.ExecuteReader
                 If rdr.Read Then
                     For DK = 1 To 24
                         If lvSort(DK) = "9999" Then Exit For
                         SF = Val(Mid(lvSort(DK), 3, 2))
-                        P5 = ""
-                        If SF = 1 Then P5 = rdr.GetValue(1) & " " & rdr.GetValue(2) & " " & rdr.GetValue(7) 'Partner
-                        If SF = 2 Then P5 = rdr.GetValue(1) 'Name
-                        If SF = 3 Then P5 = rdr.GetValue(2) 'Vorname
+                        Wert = ""
+                        If SF = 1 Then Wert = rdr.GetValue(1) & " " & rdr.GetValue(2) & " " & rdr.GetValue(7) 'Partner
+                        If SF = 2 Then Wert = rdr.GetValue(1) 'Name
+                        If SF = 3 Then Wert = rdr.GetValue(2) 'Vorname
                         If SF = 4 Then
-                            If rdr.GetValue(3) <> "" Then P5 = P5 + rdr.GetValue(3) + " " 'Strasse
-                            If rdr.GetValue(4) <> "" Then P5 = P5 + rdr.GetValue(4) + " " 'Nr
-                            If rdr.GetValue(5) <> "" Then P5 = P5 + rdr.GetValue(5) 'Zusatz
+                            If rdr.GetValue(3) <> "" Then Wert = Wert + rdr.GetValue(3) + " " 'Strasse
+                            If rdr.GetValue(4) <> "" Then Wert = Wert + rdr.GetValue(4) + " " 'Nr
+                            If rdr.GetValue(5) <> "" Then Wert = Wert + rdr.GetValue(5) 'Zusatz
                         End If
-                        If SF = 5 Then P5 = rdr.GetValue(6) 'PLZ
-                        If SF = 6 Then P5 = rdr.GetValue(7) 'Ort
-                        If SF = 7 Then P5 = rdr.GetValue(8) 'KdNr
-                        If SF = 8 Then P5 = rdr.GetValue(9) 'LFNr
-                        If SF = 9 Then P5 = rdr.GetValue(10) 'Bankkonto
-                        If SF = 10 Then P5 = rdr.GetValue(11) 'Police
-                        If SF = 11 Then P5 = rdr.GetValue(12) 'Person
-                        If SF = 12 Then P5 = rdr.GetValue(13) 'PersonNr
-                        If SF = 13 Then P5 = Path.GetDirectoryName(rdr.GetValue(0)) 'DokPfad
-                        If SF = 14 Then P5 = Path.GetFileName(rdr.GetValue(0)) 'Dokname
+                        If SF = 5 Then Wert = rdr.GetValue(6) 'PLZ
+                        If SF = 6 Then Wert = rdr.GetValue(7) 'Ort
+                        If SF = 7 Then Wert = rdr.GetValue(8) 'KdNr
+                        If SF = 8 Then Wert = rdr.GetValue(9) 'LFNr
+                        If SF = 9 Then Wert = rdr.GetValue(10) 'Bankkonto
+                        If SF = 10 Then Wert = rdr.GetValue(11) 'Police
+                        If SF = 11 Then Wert = rdr.GetValue(12) 'Person
+                        If SF = 12 Then Wert = rdr.GetValue(13) 'PersonNr
+                        If SF = 13 Then Wert = Path.GetDirectoryName(rdr.GetValue(0)) 'DokPfad
+                        If SF = 14 Then Wert = Path.GetFileName(rdr.GetValue(0)) 'Dokname
                         If SF = 15 Then
-                            P5 = rdr.GetValue(14) & rdr.GetValue(15)
+                            Wert = rdr.GetValue(14) & rdr.GetValue(15)
                             Bf.CommandText = "Select * from DokArt where DKey = @Key"
                             Bf.Parameters.Clear()
-                            Bf.Parameters.AddWithValue("@Key", P5)
+                            Bf.Parameters.AddWithValue("@Key", Wert)
                             rdr.Close()
                             rdr = Bf.ExecuteReader
                             If rdr.Read Then
-                                P5 = rdr.GetValue(3)
+                                Wert = rdr.GetValue(3)
                             End If
                             rdr.Close()
                             Bf.CommandText = "Select * from Idx where IKey = @Key"
                             Bf.Parameters.Clear()
-                            Bf.Parameters.AddWithValue("@Key", P1)
+                            Bf.Parameters.AddWithValue("@Key", DokKey)
                             rdr = Bf.ExecuteReader
                             rdr.Read()
                         End If 'Dokart
-                        If SF = 16 Then P5 = rdr.GetValue(16) 'Beleg
-                        If SF = 17 Then P5 = rdr.GetValue(17) 'RGNr
+                        If SF = 16 Then Wert = rdr.GetValue(16) 'Beleg
+                        If SF = 17 Then Wert = rdr.GetValue(17) 'RGNr
                         If SF = 18 Then
-                            If rdr.GetValue(23) <> "" Then P5 = P5 + rdr.GetValue(23) + " " 'Alias
-                            If rdr.GetValue(24) <> "" Then P5 = P5 + rdr.GetValue(24) + " " 'Alias
-                            If rdr.GetValue(25) <> "" Then P5 = P5 + rdr.GetValue(25) + " " 'Alias
-                            If rdr.GetValue(26) <> "" Then P5 = P5 + rdr.GetValue(26) + " " 'Alias
-                            If rdr.GetValue(27) <> "" Then P5 = P5 + rdr.GetValue(27) 'Alias
+                            If rdr.GetValue(23) <> "" Then Wert = Wert + rdr.GetValue(23) + " " 'Alias
+                            If rdr.GetValue(24) <> "" Then Wert = Wert + rdr.GetValue(24) + " " 'Alias
+                            If rdr.GetValue(25) <> "" Then Wert = Wert + rdr.GetValue(25) + " " 'Alias
+                            If rdr.GetValue(26) <> "" Then Wert = Wert + rdr.GetValue(26) + " " 'Alias
+                            If rdr.GetValue(27) <> "" Then Wert = Wert + rdr.GetValue(27) 'Alias
                         End If
-                        If SF = 19 Then P5 = rdr.GetValue(18) 'DokDat
-                        If SF = 20 Then P5 = rdr.GetValue(19) 'EingDat
-                        If SF = 21 Then P5 = rdr.GetValue(20) 'ZlgDat
-                        If SF = 22 Then P5 = rdr.GetValue(21) 'ErlDat
-                        If SF = 23 Then P5 = P2 'im Bearbeitungsfach seit
-                        If SF = 24 Then P5 = P3 'Termin
-                        Dim DocA As String = Strings.Right(FormatDateTime(Now, DateFormat.ShortDate), 4) & Mid(FormatDateTime(Now, DateFormat.ShortDate), 4, 2) & Strings.Left(FormatDateTime(Now, DateFormat.ShortDate), 2)
-                        Dim DocD As String = Strings.Right(P3, 4) & Mid(P3, 4, 2) & Strings.Left(P3, 2)
+                        If SF = 19 Then Wert = rdr.GetValue(18) 'DokDat
+                        If SF = 20 Then Wert = rdr.GetValue(19) 'EingDat
+                        If SF = 21 Then Wert = rdr.GetValue(20) 'ZlgDat
+                        If SF = 22 Then Wert = rdr.GetValue(21) 'ErlDat
+                        If SF = 23 Then Wert = inAFach 'im Bearbeitungsfach seit
+                        If SF = 24 Then Wert = Termin 'Termin
+                        Dim HeuteSort As String = Strings.Right(FormatDateTime(Now, DateFormat.ShortDate), 4) & Mid(FormatDateTime(Now, DateFormat.ShortDate), 4, 2) & Strings.Left(FormatDateTime(Now, DateFormat.ShortDate), 2)
+                        Dim TerminSort As String = Strings.Right(Termin, 4) & Mid(Termin, 4, 2) & Strings.Left(Termin, 2)
 
                         ' The due test runs again against today, and only due rows are added to
                         ' lvB.
-                        If DocD <= DocA Then
-                            If DK = 1 Then Item = lvB.Items.Add(P5)
+                        If TerminSort <= HeuteSort Then
+                            If DK = 1 Then Item = lvB.Items.Add(Wert)
                         End If
-                        If DK > 1 Then Item.SubItems.Add(P5)
+                        If DK > 1 Then Item.SubItems.Add(Wert)
                     Next DK
-                    Item.SubItems.Add(P4) 'freie Text
-                    Item.SubItems.Add(Dat) 'im Termin seit
-                    Item.SubItems.Add(P1) 'IKey
+                    Item.SubItems.Add(Status)
+                    Item.SubItems.Add(freierText)
+                    Item.SubItems.Add(DokKey) 'IKey
                 End If
                 rdr.Close()
             End If
@@ -759,9 +757,9 @@ Public Class FBearbeiten
             If Datums Then
                 X = Strings.Right(Item.SubItems.Item(wCol).Text, 4) + Mid(Item.SubItems.Item(wCol).Text, 4, 2) + Strings.Left(Item.SubItems.Item(wCol).Text, 2) + Strings.Right("0000000000" & LX, 10) 'LV Eintrag + LFNR
             End If
-            Dim R1 As New Index
-            R1.IKey = Item.SubItems(lvT.Columns.Count - 1).Text 'IKey
-            SortDict.Add(X, R1)
+            Dim Zeile As New Index
+            Zeile.IKey = Item.SubItems(lvT.Columns.Count - 1).Text 'IKey
+            SortDict.Add(X, Zeile)
         Next
 
         'Temp Dictionary in Ziel-dictionary sortiert kopieren **********
@@ -775,9 +773,7 @@ Public Class FBearbeiten
             Else
                 LX = LX + 1
             End If
-            Dim R2 As New Index
-            R2.IKey = Element.IKey
-            SortDictSecond.Add(LX, R2)
+            SortDictSecond.Add(LX, Element)
         Next
 
         'sortiertes Dictionary auslesen und in ListView eintragen ********
@@ -799,7 +795,7 @@ Public Class FBearbeiten
         If Vrb.State = ConnectionState.Closed Then Vrb.Open()
 
 
-        Dim P1, P2, P3, P4, P5 As String
+        Dim DokKey, inAFach, Termin, Status, Wert As String
         Dim DK As Integer
 
         For Each Element In SortDictSecond.Values
@@ -812,84 +808,84 @@ Public Class FBearbeiten
             Brdr = BBf.ExecuteReader
             BBf.Parameters.Clear()
             If Brdr.Read Then
-                P1 = Brdr.GetValue(0)
-                P2 = Brdr.GetValue(1)
-                P3 = Brdr.GetValue(2)
-                P4 = Brdr.GetValue(3)
-                Dim Dat As String = Brdr.GetValue(4)
+                DokKey = Brdr.GetValue(0)
+                inAFach = Brdr.GetValue(1)
+                Termin = Brdr.GetValue(2)
+                Status = Brdr.GetValue(3)
+                Dim freierText As String = Brdr.GetValue(4)
                 Bf.CommandText = "Select * from Idx where IKey = @Key"
                 Bf.Parameters.Clear()
-                Bf.Parameters.AddWithValue("@Key", P1)
+                Bf.Parameters.AddWithValue("@Key", DokKey)
                 rdr = Bf.ExecuteReader
                 If rdr.Read Then
                     For DK = 1 To 24
                         If lvSort(DK) = "9999" Then Exit For
                         SF = Val(Mid(lvSort(DK), 3, 2))
-                        P5 = ""
-                        If SF = 1 Then P5 = rdr.GetValue(1) & " " & rdr.GetValue(2) & " " & rdr.GetValue(7) 'Partner
-                        If SF = 2 Then P5 = rdr.GetValue(1) 'Name
-                        If SF = 3 Then P5 = rdr.GetValue(2) 'Vorname
+                        Wert = ""
+                        If SF = 1 Then Wert = rdr.GetValue(1) & " " & rdr.GetValue(2) & " " & rdr.GetValue(7) 'Partner
+                        If SF = 2 Then Wert = rdr.GetValue(1) 'Name
+                        If SF = 3 Then Wert = rdr.GetValue(2) 'Vorname
                         If SF = 4 Then
-                            If rdr.GetValue(3) <> "" Then P5 = P5 + rdr.GetValue(3) + " " 'Strasse
-                            If rdr.GetValue(4) <> "" Then P5 = P5 + rdr.GetValue(4) + " " 'Nr
-                            If rdr.GetValue(5) <> "" Then P5 = P5 + rdr.GetValue(5) 'Zusatz
+                            If rdr.GetValue(3) <> "" Then Wert = Wert + rdr.GetValue(3) + " " 'Strasse
+                            If rdr.GetValue(4) <> "" Then Wert = Wert + rdr.GetValue(4) + " " 'Nr
+                            If rdr.GetValue(5) <> "" Then Wert = Wert + rdr.GetValue(5) 'Zusatz
                         End If
-                        If SF = 5 Then P5 = rdr.GetValue(6) 'PLZ
-                        If SF = 6 Then P5 = rdr.GetValue(7) 'Ort
-                        If SF = 7 Then P5 = rdr.GetValue(8) 'KdNr
-                        If SF = 8 Then P5 = rdr.GetValue(9) 'LFNr
-                        If SF = 9 Then P5 = rdr.GetValue(10) 'Bankkonto
-                        If SF = 10 Then P5 = rdr.GetValue(11) 'Police
-                        If SF = 11 Then P5 = rdr.GetValue(12) 'Person
-                        If SF = 12 Then P5 = rdr.GetValue(13) 'PersonNr
-                        If SF = 13 Then P5 = Path.GetDirectoryName(rdr.GetValue(0)) 'DokPfad
-                        If SF = 14 Then P5 = Path.GetFileName(rdr.GetValue(0)) 'Dokname
+                        If SF = 5 Then Wert = rdr.GetValue(6) 'PLZ
+                        If SF = 6 Then Wert = rdr.GetValue(7) 'Ort
+                        If SF = 7 Then Wert = rdr.GetValue(8) 'KdNr
+                        If SF = 8 Then Wert = rdr.GetValue(9) 'LFNr
+                        If SF = 9 Then Wert = rdr.GetValue(10) 'Bankkonto
+                        If SF = 10 Then Wert = rdr.GetValue(11) 'Police
+                        If SF = 11 Then Wert = rdr.GetValue(12) 'Person
+                        If SF = 12 Then Wert = rdr.GetValue(13) 'PersonNr
+                        If SF = 13 Then Wert = Path.GetDirectoryName(rdr.GetValue(0)) 'DokPfad
+                        If SF = 14 Then Wert = Path.GetFileName(rdr.GetValue(0)) 'Dokname
                         If SF = 15 Then
-                            P5 = rdr.GetValue(14) & rdr.GetValue(15)
+                            Wert = rdr.GetValue(14) & rdr.GetValue(15)
                             Bf.CommandText = "Select * from DokArt where DKey = @Key"
                             Bf.Parameters.Clear()
-                            Bf.Parameters.AddWithValue("@Key", P5)
+                            Bf.Parameters.AddWithValue("@Key", Wert)
                             rdr.Close()
                             rdr = Bf.ExecuteReader
                             If rdr.Read Then
-                                P5 = rdr.GetValue(3)
+                                Wert = rdr.GetValue(3)
                             End If
                             rdr.Close()
                             Bf.CommandText = "Select * from Idx where IKey = @Key"
                             Bf.Parameters.Clear()
-                            Bf.Parameters.AddWithValue("@Key", P1)
+                            Bf.Parameters.AddWithValue("@Key", DokKey)
                             rdr = Bf.ExecuteReader
                             rdr.Read()
                         End If 'Dokart
-                        If SF = 16 Then P5 = rdr.GetValue(16) 'Beleg
-                        If SF = 17 Then P5 = rdr.GetValue(17) 'RGNr
+                        If SF = 16 Then Wert = rdr.GetValue(16) 'Beleg
+                        If SF = 17 Then Wert = rdr.GetValue(17) 'RGNr
                         If SF = 18 Then
-                            If rdr.GetValue(23) <> "" Then P5 = P5 + rdr.GetValue(23) + " " 'Alias
-                            If rdr.GetValue(24) <> "" Then P5 = P5 + rdr.GetValue(24) + " " 'Alias
-                            If rdr.GetValue(25) <> "" Then P5 = P5 + rdr.GetValue(25) + " " 'Alias
-                            If rdr.GetValue(26) <> "" Then P5 = P5 + rdr.GetValue(26) + " " 'Alias
-                            If rdr.GetValue(27) <> "" Then P5 = P5 + rdr.GetValue(27) 'Alias
+                            If rdr.GetValue(23) <> "" Then Wert = Wert + rdr.GetValue(23) + " " 'Alias
+                            If rdr.GetValue(24) <> "" Then Wert = Wert + rdr.GetValue(24) + " " 'Alias
+                            If rdr.GetValue(25) <> "" Then Wert = Wert + rdr.GetValue(25) + " " 'Alias
+                            If rdr.GetValue(26) <> "" Then Wert = Wert + rdr.GetValue(26) + " " 'Alias
+                            If rdr.GetValue(27) <> "" Then Wert = Wert + rdr.GetValue(27) 'Alias
                         End If
-                        If SF = 19 Then P5 = rdr.GetValue(18) 'DokDat
-                        If SF = 20 Then P5 = rdr.GetValue(19) 'EingDat
-                        If SF = 21 Then P5 = rdr.GetValue(20) 'ZlgDat
-                        If SF = 22 Then P5 = rdr.GetValue(21) 'ErlDat
-                        If SF = 23 Then P5 = P2 'im Bearbeitungsfach seit
-                        If SF = 24 Then P5 = P3 'Termin
-                        Dim DocA As String = Strings.Right(FormatDateTime(Now, DateFormat.ShortDate), 4) & Mid(FormatDateTime(Now, DateFormat.ShortDate), 4, 2) & Strings.Left(FormatDateTime(Now, DateFormat.ShortDate), 2)
-                        Dim DocD As String = Strings.Right(P3, 4) & Mid(P3, 4, 2) & Strings.Left(P3, 2)
+                        If SF = 19 Then Wert = rdr.GetValue(18) 'DokDat
+                        If SF = 20 Then Wert = rdr.GetValue(19) 'EingDat
+                        If SF = 21 Then Wert = rdr.GetValue(20) 'ZlgDat
+                        If SF = 22 Then Wert = rdr.GetValue(21) 'ErlDat
+                        If SF = 23 Then Wert = inAFach 'im Bearbeitungsfach seit
+                        If SF = 24 Then Wert = Termin 'Termin
+                        Dim HeuteSort As String = Strings.Right(FormatDateTime(Now, DateFormat.ShortDate), 4) & Mid(FormatDateTime(Now, DateFormat.ShortDate), 4, 2) & Strings.Left(FormatDateTime(Now, DateFormat.ShortDate), 2)
+                        Dim TerminSort As String = Strings.Right(Termin, 4) & Mid(Termin, 4, 2) & Strings.Left(Termin, 2)
 
                         ' Only rows whose Termin is still after today are added to lvT; a row that
                         ' has become due since the list was built is left out.
-                        If DocD > DocA Then
-                            If DK = 1 Then Item = lvT.Items.Add(P5)
+                        If TerminSort > HeuteSort Then
+                            If DK = 1 Then Item = lvT.Items.Add(Wert)
                         End If
-                        If DK > 1 And Item IsNot Nothing Then Item.SubItems.Add(P5)
+                        If DK > 1 And Item IsNot Nothing Then Item.SubItems.Add(Wert)
                     Next DK
                     If Item IsNot Nothing Then
-                        Item.SubItems.Add(P4) 'freie Text
-                        Item.SubItems.Add(Dat) 'im Termin seit
-                        Item.SubItems.Add(P1) 'IKey
+                        Item.SubItems.Add(Status)
+                        Item.SubItems.Add(freierText)
+                        Item.SubItems.Add(DokKey) 'IKey
                     End If
                 End If
                 rdr.Close()
