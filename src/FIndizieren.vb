@@ -402,7 +402,7 @@ Public Class FIndizieren
     ''' Runs on leaving either the group field or the description field, not on every keystroke. The
     ''' padding and the description lookup therefore only happen on focus loss.
     ''' </summary>
-    Private Sub tbDokG_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbDokG.Leave, tbDokBez.Leave
+    Private Sub tbDokG_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbDokG.Leave, tbDokBez.Leave
         ' Right-aligns the group code to exactly five characters. Shorter input is padded with
         ' spaces on the left, and longer input keeps only its last five characters: "12" becomes "
         ' 12" and "1234567" becomes "34567". Apostrophes are turned into backticks first, so they
@@ -422,7 +422,7 @@ Public Class FIndizieren
         rdr.Close()
     End Sub
 
-    Private Sub tbDokNr_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbDokNr.Leave
+    Private Sub tbDokNr_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbDokNr.Leave
         ' Uses the same five-character right alignment as the group code. The lookup below only
         ' matches DokArt keys that were built with this padding.
         tbDokNr.Text = Strings.Right(Space(5) & Replace(tbDokNr.Text, "'", "`"), 5)
@@ -513,45 +513,35 @@ Public Class FIndizieren
         wDokPfad = Path.GetDirectoryName(lbDokName.Text)
         If wDokPfad = "" Then Exit Sub
 
-        Dim i As Integer = -1
-
         Dim files() As String = Directory.GetFiles(wDokPfad)
 
-        Dim Afiles(files.Count - 1) As String
-
-        For Each file As String In files
-            i += 1
-            Afiles(i) = file
-        Next
         ' Sorted so the next document is the first unindexed one by full path, in
         ' culture-sensitive string order, not the order the file system returns.
-        Array.Sort(Afiles)
+        Array.Sort(files)
 
-        Dim temp As Boolean = False
+        Dim gefunden As Boolean = False
         Dim iFile As Integer
         ' Only files directly in the folder are checked, because GetFiles without options does not
-        ' recurse. For an empty folder, i stays -1, the loop does not run and the message is
-        ' shown.
-        For iFile = 0 To i
-            Bf.CommandText = "Select * from Idx where IKey ='" & SqlStr(Afiles(iFile)) & "'"
+        ' recurse. For an empty folder the loop does not run and the message is shown.
+        For iFile = 0 To files.Count - 1
+            Bf.CommandText = "Select * from Idx where IKey ='" & SqlStr(files(iFile)) & "'"
             rdr = Bf.ExecuteReader
             ' The thumbnail cache Thumbs.db is no document and is passed over.
-            If rdr.Read = False And Path.GetFileName(Afiles(iFile)) <> "Thumbs.db" Then
-                temp = True
+            If rdr.Read = False And Path.GetFileName(files(iFile)) <> "Thumbs.db" Then
+                gefunden = True
                 rdr.Close()
                 Exit For
             End If
             rdr.Close()
         Next
 
-        Dim j As Integer = iFile + 1
-        If temp = False Then
+        If gefunden = False Then
             MsgBox("Es sind alle Dokumente dieses Verzeichnisses indiziert")
         Else
             ' Setting the label fires lbDokName_TextChanged, which loads the preview and any
             ' stored index values before the mask is cleared. The event only fires when the text
             ' actually changes.
-            lbDokName.Text = Afiles(iFile)
+            lbDokName.Text = files(iFile)
             leereMaske()
 
             ' Refreshes the list of files in this folder that still lack index values.
@@ -898,7 +888,6 @@ Public Class FIndizieren
 
     Private Sub tbKDNr_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbKDNr.Leave
         tbKDNr.Text = HoKo(tbKDNr.Text)
-        Dim nKey = tbKDNr.Text & "Kunden-Nr"
         ' Takes the first Nummern row with this number and kind; its column 3 holds the partner
         ' key. A number stored under several partners fills the fields from whichever row comes
         ' first.
@@ -931,7 +920,6 @@ Public Class FIndizieren
 
     Private Sub tbLFNr_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbLFNr.Leave
         tbLFNr.Text = HoKo(tbLFNr.Text)
-        Dim nKey = tbLFNr.Text & "Nr bei Lieferant"
         Bf.CommandText = "Select * from Nummern where Nummer = '" & SqlStr(tbLFNr.Text) & "' and Art = 'Nr bei Lieferant'"
         rdr = Bf.ExecuteReader
         Dim partnerKey As String = ""
@@ -958,7 +946,6 @@ Public Class FIndizieren
 
     Private Sub tbBKonto_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbBKonto.Leave
         tbBKonto.Text = HoKo(tbBKonto.Text)
-        Dim nKey = tbBKonto.Text & "Bankkonto-Nr"
         Bf.CommandText = "Select * from Nummern where Nummer = '" & SqlStr(tbBKonto.Text) & "' and Art = 'Bankkonto-Nr'"
         rdr = Bf.ExecuteReader
         Dim partnerKey As String = ""
@@ -983,7 +970,6 @@ Public Class FIndizieren
 
     Private Sub tbVPolice_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbVPolice.Leave
         tbVPolice.Text = HoKo(tbVPolice.Text)
-        Dim nKey = tbVPolice.Text & "VersPolice-Nr"
         Bf.CommandText = "Select * from Nummern where Nummer = '" & SqlStr(tbVPolice.Text) & "' and Art = 'VersPolice-Nr'"
         rdr = Bf.ExecuteReader
         Dim partnerKey As String = ""
@@ -1101,31 +1087,26 @@ Public Class FIndizieren
     Sub lv2Fill()
         wDokPfad = Path.GetDirectoryName(lbDokName.Text)
 
-        Dim i As Integer = -1
         Dim j As Integer = 0
         Dim files() As String = Directory.GetFiles(wDokPfad)
 
-        Dim Afiles(files.Count - 1) As String
-
         For Each file As String In files
-            i += 1
-            Afiles(i) = file
-            Bf.CommandText = "Select * from Idx where IKey = '" & SqlStr(Afiles(i)) & "'"
+            Bf.CommandText = "Select * from Idx where IKey = '" & SqlStr(file) & "'"
             Dim rdr1 As SqlCeDataReader = Bf.ExecuteReader
             If rdr1.Read = False Then j += 1
             rdr1.Close()
         Next
         ' Sorted only for the list below; the count does not depend on order.
-        Array.Sort(Afiles)
+        Array.Sort(files)
 
         lv2.Clear()
         lv2.Columns.Add("noch zu indizierende Dokumente: " & j, 600)
 
-        For iFile As Integer = 0 To i
-            Bf.CommandText = "Select * from Idx where IKey = '" & SqlStr(Afiles(iFile)) & "'"
+        For Each file As String In files
+            Bf.CommandText = "Select * from Idx where IKey = '" & SqlStr(file) & "'"
             Dim rdr1 As SqlCeDataReader = Bf.ExecuteReader
             If rdr1.Read = False Then
-                lv2.Items.Add(Afiles(iFile))
+                lv2.Items.Add(file)
             End If
             rdr1.Close()
         Next
