@@ -18,7 +18,7 @@ Public Class FNummern
 
     'Datenbank
     Private SQLDB As String = "Data Source=eArchiv.sdf"
-    Private engine As New SqlCeEngine(SQLDB) 'Hier Neue Zeile hinzugefügt
+    Private engine As New SqlCeEngine(SQLDB)
     Dim Vrb As New SqlCeConnection(SQLDB)
     Dim Bf As SqlCeCommand = Vrb.CreateCommand()
 
@@ -80,7 +80,7 @@ Public Class FNummern
     ''' This is bound to SelectedIndexChanged, so typing into the partner box does not refresh the
     ''' list; only picking an entry does.
     ''' </summary>
-    Private Sub cbPartner_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbPartner.SelectedIndexChanged
+    Private Sub cbPartner_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbPartner.SelectedIndexChanged
         Call AnzeigenP()
     End Sub
 
@@ -121,7 +121,7 @@ Public Class FNummern
             Dim selectedItem As ListViewItem = lv.SelectedItems(0)
             ' The list columns are Nummer, Partner, Art, so subitems are read in the order 0, 2, 1
             ' to match the key order Nummer, Art, Partner.
-            Dim naa As String = selectedItem.SubItems(0).Text & selectedItem.SubItems(2).Text & selectedItem.SubItems(1).Text
+            Dim nKey As String = selectedItem.SubItems(0).Text & selectedItem.SubItems(2).Text & selectedItem.SubItems(1).Text
             ' When a number, a partner and one specific type are filled in, the key is built from
             ' these fields instead of from the clicked row.
             If Me.tbNr.Text <> "" And Me.cbPartner.Text <> "" And Not rbAlle.Checked Then
@@ -132,11 +132,11 @@ Public Class FNummern
                 If Me.rbKDNr.Checked Then art = "Kunden-Nr"
                 If Me.rbLFNr.Checked Then art = "Nr bei Lieferant"
                 If Me.rbVersPol.Checked Then art = "VersPolice-Nr"
-                naa = Me.tbNr.Text & art & Me.cbPartner.Text
+                nKey = Me.tbNr.Text & art & Me.cbPartner.Text
             End If
             Bf.Parameters.Clear()
             Bf.CommandText = "Select * from Nummern where NKey = @NKey"
-            Bf.Parameters.AddWithValue("@NKey", naa)
+            Bf.Parameters.AddWithValue("@NKey", nKey)
             Dim Inhalt2 As SqlCeDataReader = Bf.ExecuteReader()
             Dim pid As String = ""
             If Inhalt2.Read Then
@@ -175,10 +175,10 @@ Public Class FNummern
         tempStop = True ' um "Ereignis" vorübergehend abzuschalten
         If lv.SelectedItems.Count > 0 Then
             Dim selectedItem As ListViewItem = lv.SelectedItems(0)
-            Dim naa As String = selectedItem.SubItems(0).Text & selectedItem.SubItems(2).Text & selectedItem.SubItems(1).Text
+            Dim nKey As String = selectedItem.SubItems(0).Text & selectedItem.SubItems(2).Text & selectedItem.SubItems(1).Text
             Bf.Parameters.Clear()
             Bf.CommandText = "Select * from Nummern where NKey = @NKey"
-            Bf.Parameters.AddWithValue("@NKey", naa)
+            Bf.Parameters.AddWithValue("@NKey", nKey)
             Dim Inhalt2 As SqlCeDataReader = Bf.ExecuteReader()
             If Inhalt2.Read Then
                 Me.tbNr.Text = Inhalt2.GetValue(1)
@@ -196,23 +196,23 @@ Public Class FNummern
     End Sub
 
     
-    Private Sub lv_UNclick(sender As Object, e As EventArgs) Handles btÜbernehmen.Click
+    Private Sub btÜbernehmen_Click(sender As Object, e As EventArgs) Handles btÜbernehmen.Click
         ' Transferring needs both a number and a partner.
         If Me.tbNr.Text = "" Or Me.cbPartner.Text = "" Then
             Exit Sub
         End If
-        Dim naa As String = ""
+        Dim nKey As String = ""
         If Me.tbNr.Text <> "" And Me.cbPartner.Text <> "" And Not rbAlle.Checked Then
             Dim art As String = ""
             If Me.rbBankKto.Checked Then art = "Bankkonto-Nr"
             If Me.rbKDNr.Checked Then art = "Kunden-Nr"
             If Me.rbLFNr.Checked Then art = "Nr bei Lieferant"
             If Me.rbVersPol.Checked Then art = "VersPolice-Nr"
-            naa = Me.tbNr.Text & art & Me.cbPartner.Text
+            nKey = Me.tbNr.Text & art & Me.cbPartner.Text
         End If
         Bf.Parameters.Clear()
         Bf.CommandText = "Select * from Nummern where NKey = @NKey"
-        Bf.Parameters.AddWithValue("@NKey", naa)
+        Bf.Parameters.AddWithValue("@NKey", nKey)
         Dim Inhalt2 As SqlCeDataReader = Bf.ExecuteReader()
         Dim pid As String = ""
         If Inhalt2.Read Then
@@ -277,10 +277,10 @@ Public Class FNummern
         If Me.rbVersPol.Checked Then art = "VersPolice-Nr"
         ' The key is built from the fields, as übernehmen does; whether it exists decides between
         ' update and insert.
-        Dim naa As String = Me.tbNr.Text & art & Me.cbPartner.Text
+        Dim nKey As String = Me.tbNr.Text & art & Me.cbPartner.Text
         Bf.Parameters.Clear()
         Bf.CommandText = "Select * from Nummern where NKey = @NKey"
-        Bf.Parameters.AddWithValue("@NKey", naa)
+        Bf.Parameters.AddWithValue("@NKey", nKey)
         Dim Inhalt2 As SqlCeDataReader = Bf.ExecuteReader()
         ' Clearing drops the @NKey of the lookup, so both statements below get the same four
         ' parameters, added after the branch.
@@ -299,12 +299,12 @@ Public Class FNummern
             Bf.CommandText &= "@Partner)"
         End If
         Inhalt2.Close()
-        Bf.Parameters.AddWithValue("@NKey", naa)
+        Bf.Parameters.AddWithValue("@NKey", nKey)
         Bf.Parameters.AddWithValue("@Nummer", Me.tbNr.Text)
         Bf.Parameters.AddWithValue("@Art", art)
         Bf.Parameters.AddWithValue("@Partner", Me.cbPartner.Text)
         Bf.ExecuteNonQuery()
-        oldkey = naa
+        oldkey = nKey
 
         lv.Clear()
         Anzeigen()
@@ -313,7 +313,6 @@ Public Class FNummern
     Private Sub btlöschen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btlöschen.Click
         If MsgBox("Wollen Sie die Nummer " & oldkey & " wirklich löschen?", MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then Exit Sub
 
-        Dim naa As String = ""
         ' This deletes only while a row is selected, using the key kept by
         ' lv_SelectedIndexChanged. The fields are reset either way.
         If lv.SelectedItems.Count = 1 Then
@@ -360,21 +359,21 @@ Public Class FNummern
             ' This is a string comparison, not a prefix match. Typing "47" lists "47", "4711" and
             ' "9" but not "46". An empty box lists every row.
             If Me.tbNr.Text <= Inhalt.GetValue(1) Then
-                Dim anzg1 As Boolean = False
+                Dim artPasst As Boolean = False
                 If rbAlle.Checked Then
-                    anzg1 = True
+                    artPasst = True
                 End If
-                If Me.rbKDNr.Checked And (Inhalt.GetValue(2) = "Kunden-Nr") Then anzg1 = True
-                If Me.rbLFNr.Checked And (Inhalt.GetValue(2) = "Nr bei Lieferant") Then anzg1 = True
-                If Me.rbBankKto.Checked And (Inhalt.GetValue(2) = "Bankkonto-Nr") Then anzg1 = True
-                If Me.rbVersPol.Checked And (Inhalt.GetValue(2) = "VersPolice-Nr") Then anzg1 = True
+                If Me.rbKDNr.Checked And (Inhalt.GetValue(2) = "Kunden-Nr") Then artPasst = True
+                If Me.rbLFNr.Checked And (Inhalt.GetValue(2) = "Nr bei Lieferant") Then artPasst = True
+                If Me.rbBankKto.Checked And (Inhalt.GetValue(2) = "Bankkonto-Nr") Then artPasst = True
+                If Me.rbVersPol.Checked And (Inhalt.GetValue(2) = "VersPolice-Nr") Then artPasst = True
 
-                Dim anzg2 As Boolean = False
+                Dim partnerPasst As Boolean = False
                 ' The partner filter uses the same comparison: rows whose partner sorts at or
                 ' after the typed text are shown.
-                If Me.cbPartner.Text <> "" And (Me.cbPartner.Text <= Inhalt.GetValue(3)) Then anzg2 = True
-                If Me.cbPartner.Text = "" Then anzg2 = True
-                If anzg1 And anzg2 Then
+                If Me.cbPartner.Text <> "" And (Me.cbPartner.Text <= Inhalt.GetValue(3)) Then partnerPasst = True
+                If Me.cbPartner.Text = "" Then partnerPasst = True
+                If artPasst And partnerPasst Then
                     ' Nummern
                     Dim item As ListViewItem = lv.Items.Add(Inhalt.GetValue(1))
                     item.SubItems.Add(Inhalt.GetValue(3))
@@ -418,21 +417,21 @@ Public Class FNummern
 
         Dim Nnummer As Nummer
         For Each Nnummer In Nummern.Values
-            Dim anzg1 As Boolean = False
+            Dim artPasst As Boolean = False
             If rbAlle.Checked Then
-                anzg1 = True
+                artPasst = True
             End If
-            If Me.rbKDNr.Checked And Nnummer.Art = "Kunden-Nr" Then anzg1 = True
-            If Me.rbLFNr.Checked And Nnummer.Art = "Nr bei Lieferant" Then anzg1 = True
-            If Me.rbBankKto.Checked And Nnummer.Art = "Bankkonto-Nr" Then anzg1 = True
-            If Me.rbVersPol.Checked And Nnummer.Art = "VersPolice-Nr" Then anzg1 = True
+            If Me.rbKDNr.Checked And Nnummer.Art = "Kunden-Nr" Then artPasst = True
+            If Me.rbLFNr.Checked And Nnummer.Art = "Nr bei Lieferant" Then artPasst = True
+            If Me.rbBankKto.Checked And Nnummer.Art = "Bankkonto-Nr" Then artPasst = True
+            If Me.rbVersPol.Checked And Nnummer.Art = "VersPolice-Nr" Then artPasst = True
 
 
-            Dim anzg2 As Boolean = False
-            If Me.cbPartner.Text <> "" And Me.cbPartner.Text <= Nnummer.Partner Then anzg2 = True
-            If Me.cbPartner.Text = "" Then anzg2 = True
+            Dim partnerPasst As Boolean = False
+            If Me.cbPartner.Text <> "" And Me.cbPartner.Text <= Nnummer.Partner Then partnerPasst = True
+            If Me.cbPartner.Text = "" Then partnerPasst = True
 
-            If anzg1 And anzg2 Then
+            If artPasst And partnerPasst Then
                 ' nun die werte in den Listview einfügen
                 With Nnummer
                     Dim item As ListViewItem = lv.Items.Add(.Nummer)
