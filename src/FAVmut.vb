@@ -299,7 +299,7 @@ Public Class FAVmut
     ''' <summary>
     ''' Unsaved changes in the fields are discarded.
     ''' </summary>
-    Private Sub tbEnde_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btEnde.Click
+    Private Sub btEnde_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btEnde.Click
         FBearbeiten.Anzeige()
         Me.Close()
     End Sub

@@ -154,7 +154,7 @@ Public Class FDokArt
         tempStop = False
         Me.Close()
     End Sub
-    Private Sub lv_UNclick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btÜbernehmen.Click
+    Private Sub btÜbernehmen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btÜbernehmen.Click
         ' -- Nur den Text mit <Click> übernehmen
         If tbGruppe.Text = "" Or tbNr.Text = "" Then
             ' -- nichts zurückstellen, leere "Keys"
@@ -186,7 +186,7 @@ Public Class FDokArt
         End If
 
     End Sub
-    Private Sub lv_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lv.ItemSelectionChanged
+    Private Sub lv_ItemSelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lv.ItemSelectionChanged
         If lv.SelectedItems.Count > 0 And Not tempStop Then
             ' Set before filling the text boxes so the Leave handlers and Anzeigen skip their
             ' work. It also keeps this handler from running its body again while active.

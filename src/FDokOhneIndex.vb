@@ -9,11 +9,11 @@ Public Class FDokOhneIndex
     Dim Bf As SqlCeCommand = Vrb.CreateCommand
 
     Private Sub FDokOhneIndex_Load(sender As Object, e As EventArgs) Handles Me.Load
-        ' Starts below any eight-digit date, so the first row always wins; with no rows Path stays
+        ' Starts below any eight-digit date, so the first row always wins; with no rows Pfad stays
         ' empty and the picker opens at its default.
-        Dim älteste As String = "00000000"
-        Dim Path As String = ""
-        Dim hst As String
+        Dim neueste As String = "00000000"
+        Dim Pfad As String = ""
+        Dim datum As String
         If Vrb.State = ConnectionState.Closed Then Vrb.Open()
         Dim re As SqlCeDataReader
         Bf.CommandText = "Select * from Idx"
@@ -21,15 +21,15 @@ Public Class FDokOhneIndex
         Do While re.Read
             ' Column 18 is read as dd.mm.yyyy and rebuilt as yyyymmdd, so string comparison orders
             ' by date, e.g. "05.03.2021" becomes "20210305".
-            hst = Strings.Right(re.GetValue(18), 4) + Mid(re.GetValue(18), 4, 2) + Strings.Left(re.GetValue(18), 2)
+            datum = Strings.Right(re.GetValue(18), 4) + Mid(re.GetValue(18), 4, 2) + Strings.Left(re.GetValue(18), 2)
             ' Strict comparison keeps the first row among equal newest dates.
-            If älteste < hst Then älteste = hst : Path = System.IO.Path.GetDirectoryName(re.GetValue(0))
+            If neueste < datum Then neueste = datum : Pfad = System.IO.Path.GetDirectoryName(re.GetValue(0))
         Loop
         re.Close()
 
         Dim FBD As New FolderBrowserDialog
         Dim strPath As String = ""
-        FBD.SelectedPath = Path
+        FBD.SelectedPath = Pfad
         If FBD.ShowDialog() = DialogResult.OK Then
             strPath = FBD.SelectedPath
         End If

@@ -37,14 +37,14 @@ Public Class FPartner
         ' Uses the typed text as the exact PKey. With empty text nothing is copied, but the form
         ' still closes.
         If tbSuche.Text <> "" Then
-            Dim Ort As String = tbSuche.Text
+            Dim Partner As String = tbSuche.Text
 
-            If FSuche.Visible = True Then FSuche.cbPartner.Text = Ort
+            If FSuche.Visible = True Then FSuche.cbPartner.Text = Partner
 
             If FIndizieren.Visible = True Then
                 Bf.CommandText = "Select * from Partner where PKey = @PKey"
                 Bf.Parameters.Clear()
-                Bf.Parameters.AddWithValue("@PKey", Ort)
+                Bf.Parameters.AddWithValue("@PKey", Partner)
 
                 Dim rdr As SqlCeDataReader = Bf.ExecuteReader
 

@@ -142,11 +142,11 @@ Public Class FPerson
             ' A Person's PKey is the partner followed by the person name, with no separator, e.g.
             ' "Meier" & "Hans" = "MeierHans". Subitem 0 is column 3 (Partner) and subitem 1 is
             ' column 1 (Person).
-            Dim item As String = lvz.SubItems(0).Text & lvz.SubItems(1).Text
+            Dim PKey As String = lvz.SubItems(0).Text & lvz.SubItems(1).Text
 
             Bf.CommandText = "Select * from Person where PKey = @Wert"
             Bf.Parameters.Clear()
-            Bf.Parameters.AddWithValue("@Wert", item)
+            Bf.Parameters.AddWithValue("@Wert", PKey)
             rdr = Bf.ExecuteReader()
             If (rdr.Read) Then
                 ' Column order in Person is 1 = Person, 2 = PNr, 3 = Partner. A NULL in any of
@@ -213,11 +213,11 @@ Public Class FPerson
 
         If lv.SelectedItems.Count = 1 Then
             Dim lvz As ListViewItem = lv.SelectedItems(0)
-            Dim item As String = lvz.SubItems(0).Text & lvz.SubItems(1).Text
+            Dim PKey As String = lvz.SubItems(0).Text & lvz.SubItems(1).Text
 
             Bf.CommandText = "Select * from Person where PKey = @Wert"
             Bf.Parameters.Clear()
-            Bf.Parameters.AddWithValue("@Wert", item)
+            Bf.Parameters.AddWithValue("@Wert", PKey)
             rdr = Bf.ExecuteReader()
             If (rdr.Read) Then
                 tbPartner.Text = rdr.GetValue(3)
@@ -230,16 +230,16 @@ Public Class FPerson
     End Sub
 
 
-    Private Sub lv_UNclick(sender As System.Object, e As System.EventArgs) Handles btÜbernehmen.Click
+    Private Sub btÜbernehmen_Click(sender As System.Object, e As System.EventArgs) Handles btÜbernehmen.Click
         If tbPerson.Text = "" Or tbPersonNr.Text = "" Then
         Else
             ' Only Partner and Person form the key; the personnel number is required by the check
             ' above but plays no part in the lookup.
-            Dim item As String = tbPartner.Text & tbPerson.Text
+            Dim PKey As String = tbPartner.Text & tbPerson.Text
 
             Bf.CommandText = "Select * from Person where PKey = @Wert"
             Bf.Parameters.Clear()
-            Bf.Parameters.AddWithValue("@Wert", item)
+            Bf.Parameters.AddWithValue("@Wert", PKey)
             rdr = Bf.ExecuteReader()
             If (rdr.Read) Then
                 tbPartner.Text = rdr.GetValue(3)
