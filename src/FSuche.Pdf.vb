@@ -25,7 +25,7 @@ Partial Public Class FSuche
         ' endstream; the 547 is replaced by the measured count below.
         sb = sb + "8 0 obj << /Length 547 >>" + vbCrLf
         sb = sb + "stream" + vbCrLf
-        Dim s As Integer = Len(sb)
+        Dim streamAnfang As Integer = Len(sb)
         sb = sb + "  0.5 0 0 rg 0 1 0 RG" + vbCrLf
         sb = sb + "  /F1 11 Tf" + vbCrLf
         sb = sb + "  BT 72 770 Td (ich teste hier eine ganze Menge Buchstaben, mit ä, ö und ü) Tj " + vbCrLf
@@ -41,13 +41,13 @@ Partial Public Class FSuche
         sb = sb + "  400 100 m 400 200 l 410 200 l 410 280 490 280 490 200 c 500 200 l 500 100 l S" + vbCrLf
         sb = sb + "" + vbCrLf
 
-        Dim e1 As Integer
-        e1 = Len(sb)
-        sb = Replace(sb, "/Length 547", "/Length " & (e1 - s))
+        Dim streamEnde As Integer
+        streamEnde = Len(sb)
+        sb = Replace(sb, "/Length 547", "/Length " & (streamEnde - streamAnfang))
         sb = sb + "endstream" + vbCrLf
         sb = sb + "endobj" + vbCrLf
-        Dim s2 As Integer
-        s2 = Len(sb)
+        Dim xrefPos As Integer
+        xrefPos = Len(sb)
         ' Referenztabelle: each object starts right after the line break before "n 0 obj".
         sb = sb + "xref 0 9" + vbCrLf
         ' Object 0 heads the free list and always carries generation 65535.
@@ -62,7 +62,7 @@ Partial Public Class FSuche
         sb = sb + ">>" + vbCrLf
         ' startxref gives the offset of the xref keyword, taken as the string length before it;
         ' written with the font's one-byte encoding, each character is one byte.
-        sb = sb + "startxref " & s2 & vbCrLf
+        sb = sb + "startxref " & xrefPos & vbCrLf
 
         sb = sb + "%%EOF" + vbCrLf
 
@@ -95,7 +95,7 @@ Partial Public Class FSuche
         sb = sb + "6 0 obj << /Type /Page /Parent 3 0 R /Contents 7 0 R >> endobj" + vbCrLf
         sb = sb + "7 0 obj << /Length 547 >>" + vbCrLf
         sb = sb + "stream" + vbCrLf
-        Dim s As Integer = Len(sb)
+        Dim streamAnfang As Integer = Len(sb)
         sb = sb + "  0.5 0 0 rg 0 1 0 RG" + vbCrLf
         sb = sb + "  /F1 11 Tf" + vbCrLf
         sb = sb + "  BT 72 770 Td (ich teste hier eine ganze Menge Buchstaben, mit ä, ö und ü) Tj " + vbCrLf
@@ -107,13 +107,13 @@ Partial Public Class FSuche
         sb = sb + "  0.1 w 72 468 m 518 468 l f" + vbCrLf
         sb = sb + "  300 100 m 300 155.23 255.23 200 200 200 c 144.77 200 100 155.23 100 100 c S" + vbCrLf
         sb = sb + "  400 100 m 400 200 l 410 200 l 410 280 490 280 490 200 c 500 200 l 500 100 l S" + vbCrLf
-        Dim e As Integer
-        e = Len(sb)
-        sb = Replace(sb, "/Length 547", "/Length " & (e - s))
+        Dim streamEnde As Integer
+        streamEnde = Len(sb)
+        sb = Replace(sb, "/Length 547", "/Length " & (streamEnde - streamAnfang))
         sb = sb + "endstream" + vbCrLf
         sb = sb + "endobj" + vbCrLf
-        Dim s2 As Integer
-        s2 = Len(sb)
+        Dim xrefPos As Integer
+        xrefPos = Len(sb)
         ' Referenztabelle: each object starts right after the line break before "n 0 obj".
         sb = sb + "xref 0 8" + vbCrLf
         sb = sb + "0000000000 65535 f " + vbCrLf
@@ -127,7 +127,7 @@ Partial Public Class FSuche
         sb = sb + "/Root 2 0 R" + vbCrLf
         sb = sb + ">>" + vbCrLf
         ' Start der Referenztabelle angeben
-        sb = sb + "startxref " & s2 & vbCrLf
+        sb = sb + "startxref " & xrefPos & vbCrLf
         ' Dateiende
         sb = sb + "%%EOF" + vbCrLf
 
