@@ -23,21 +23,21 @@ Partial Public Class FSuche
         If File.Exists("Partner.dat") Then
             Using PFile As StreamReader = File.OpenText("Partner.dat")
                 Do Until PFile.EndOfStream
-                    Dim sFile As String = PFile.ReadLine
+                    Dim sZeile As String = PFile.ReadLine
                     ' Each line must hold at least 10 fields split on "·", or indexing throws and
                     ' the import stops; extra fields are ignored. Doubling quotes keeps a value
                     ' inside its literal, for example a'b becomes 'a''b'.
                     Bf.CommandText = "Insert into Partner (PKey, Name, Vorname, Adr1, Adr2, Adr3, PLZ, Ort, KundenNr, LFNr, Anrede) values ('"
-                    Bf.CommandText &= Replace(sFile.Split("·")(0), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(1), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(2), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(3), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(4), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(5), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(6), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(7), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(8), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(9), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(0), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(1), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(2), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(3), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(4), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(5), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(6), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(7), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(8), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(9), "'", "''") & "', '"
                     ' Anrede never comes from the file: only fields 0 to 9 are read, and this
                     ' closes the eleventh value as an empty string.
                     Bf.CommandText &= "')"
@@ -55,12 +55,12 @@ Partial Public Class FSuche
         If File.Exists("Person.dat") Then
             Using PFile As StreamReader = File.OpenText("Person.dat")
                 Do Until PFile.EndOfStream
-                    Dim sFile As String = PFile.ReadLine
+                    Dim sZeile As String = PFile.ReadLine
                     Bf.CommandText = "Insert into Person (PKey, Person, PNr, Partner) values ('"
-                    Bf.CommandText &= Replace(sFile.Split("·")(0), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(1), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(2), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(3), "'", "''") & "')"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(0), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(1), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(2), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(3), "'", "''") & "')"
                     Bf.ExecuteNonQuery()
                 Loop
 
@@ -72,12 +72,12 @@ Partial Public Class FSuche
         If File.Exists("Nummern.dat") Then
             Using PFile As StreamReader = File.OpenText("Nummern.dat")
                 Do Until PFile.EndOfStream
-                    Dim sFile As String = PFile.ReadLine
+                    Dim sZeile As String = PFile.ReadLine
                     Bf.CommandText = "Insert into Nummern (NKey, Nummer, Art, Partner) values ('"
-                    Bf.CommandText &= Replace(sFile.Split("·")(0), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(1), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(2), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(3), "'", "''") & "')"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(0), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(1), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(2), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(3), "'", "''") & "')"
                     Bf.ExecuteNonQuery()
                 Loop
 
@@ -90,12 +90,12 @@ Partial Public Class FSuche
         If File.Exists("DokArt.dat") Then
             Using PFile As StreamReader = File.OpenText("DokArt.dat")
                 Do Until PFile.EndOfStream
-                    Dim sFile As String = PFile.ReadLine
+                    Dim sZeile As String = PFile.ReadLine
                     Bf.CommandText = "Insert into DokArt (DKey, Gruppe, Nr, Bez) values ('"
-                    Bf.CommandText &= Replace(sFile.Split("·")(0), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(1), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(2), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(3), "'", "''") & "')"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(0), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(1), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(2), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(3), "'", "''") & "')"
                     Bf.ExecuteNonQuery()
                 Loop
 
@@ -116,36 +116,36 @@ Partial Public Class FSuche
                     Bf.CommandText = "Insert into Idx (IKey, Name, Vorname, Adr1, Adr2, Adr3, PLZ, Ort, "
                     Bf.CommandText &= "KundenNr, LfNr, Bank, Police, Person, PNr, DokGr, DokNr, BelegNr, RGNr, "
                     Bf.CommandText &= "DatumDok, DatumEing, DatumBez, DatumErl, HauptDok, Alias1, Alias2, Alias3, Alias4, Alias5, Unbez) values ('"
-                    Dim sFile As String = PFile.ReadLine
-                    Bf.CommandText &= Replace(sFile.Split("·")(0), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(1), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(2), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(3), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(4), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(5), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(6), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(7), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(8), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(9), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(10), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(11), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(12), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(13), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(14), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(15), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(16), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(17), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(18), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(19), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(20), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(21), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(22), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(23), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(24), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(25), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(26), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(27), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(28), "'", "''") & "')"
+                    Dim sZeile As String = PFile.ReadLine
+                    Bf.CommandText &= Replace(sZeile.Split("·")(0), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(1), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(2), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(3), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(4), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(5), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(6), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(7), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(8), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(9), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(10), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(11), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(12), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(13), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(14), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(15), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(16), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(17), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(18), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(19), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(20), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(21), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(22), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(23), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(24), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(25), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(26), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(27), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(28), "'", "''") & "')"
                     Bf.ExecuteNonQuery()
                 Loop
 
@@ -159,17 +159,17 @@ Partial Public Class FSuche
         If File.Exists("Lizenz.dat") Then
             Using PFile As StreamReader = File.OpenText("Lizenz.dat")
                 Do Until PFile.EndOfStream
-                    Dim sFile As String = PFile.ReadLine
+                    Dim sZeile As String = PFile.ReadLine
                     Bf.CommandText = "Insert into Lizenz (Name, PLZ, Ort, LC1, LC2, LC3, LC4, LC5, Datum) values ('"
-                    Bf.CommandText &= Replace(sFile.Split("·")(0), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(1), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(2), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(3), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(4), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(5), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(6), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(7), "'", "''") & "', '"
-                    Bf.CommandText &= Replace(sFile.Split("·")(8), "'", "''") & "')"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(0), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(1), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(2), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(3), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(4), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(5), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(6), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(7), "'", "''") & "', '"
+                    Bf.CommandText &= Replace(sZeile.Split("·")(8), "'", "''") & "')"
                     Bf.ExecuteNonQuery()
                 Loop
 
