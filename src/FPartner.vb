@@ -109,10 +109,10 @@ Public Class FPartner
 
     Private Sub lv_DblClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lv.DoubleClick
         If lv.SelectedItems.Count > 0 Then
-            Dim ListViewItem As ListViewItem = lv.SelectedItems(0)
+            Dim lvItem As ListViewItem = lv.SelectedItems(0)
             ' Builds the lookup key as "Name Vorname Ort" from the list columns (SubItems 0, 1 and
             ' 3, skipping PLZ at 2). A partner is found only if its PKey has exactly this form.
-            Dim Partner As String = ListViewItem.SubItems(0).Text + " " + ListViewItem.SubItems(1).Text + " " + ListViewItem.SubItems(3).Text
+            Dim Partner As String = lvItem.SubItems(0).Text + " " + lvItem.SubItems(1).Text + " " + lvItem.SubItems(3).Text
 
             If FSuche.Visible = True Then FSuche.cbPartner.Text = Partner
 
@@ -177,8 +177,8 @@ Public Class FPartner
         ' that assignment and cleared only afterwards.
         tempStop = True
         If lv.SelectedItems.Count = 1 Then
-            Dim ListViewItem As ListViewItem = lv.SelectedItems(0)
-            Dim Partner As String = ListViewItem.SubItems(0).Text + " " + ListViewItem.SubItems(1).Text + " " + ListViewItem.SubItems(3).Text
+            Dim lvItem As ListViewItem = lv.SelectedItems(0)
+            Dim Partner As String = lvItem.SubItems(0).Text + " " + lvItem.SubItems(1).Text + " " + lvItem.SubItems(3).Text
 
             tbSuche.Text = Partner
 

@@ -77,7 +77,7 @@ Partial Public Class FSuche
 
 
 
-            Dim Dok2 As String = ""
+            Dim DokBez As String = ""
             Bf.CommandText = "Select * from Idx where IKey = @IKey"
             Bf.Parameters.Clear()
             Bf.Parameters.AddWithValue("@IKey", HauptKey)
@@ -87,9 +87,9 @@ Partial Public Class FSuche
                 ' The document type key is columns 14 and 15 joined as strings, matching
                 ' DokArt.DKey. An unknown type leaves the name empty.
                 Dim Dokart As String = r.GetValue(14) & r.GetValue(15)
-                If DokL.ContainsKey(Dokart) Then Dok2 = DokL.Item(Dokart).Bez
+                If DokL.ContainsKey(Dokart) Then DokBez = DokL.Item(Dokart).Bez
 
-                itm = lv.Items.Add(Dok2)
+                itm = lv.Items.Add(DokBez)
                 If cbPartner.Text = "" Then
                     itm.SubItems.Add(r.GetValue(1) & " " & r.GetValue(2) & " " & r.GetValue(7))
                 End If
@@ -131,10 +131,10 @@ Partial Public Class FSuche
             While r.Read
 
                 ' As for the main document, an unknown type leaves the name empty.
-                Dok2 = ""
-                If DokL.ContainsKey(r.GetValue(14) & r.GetValue(15)) Then Dok2 = DokL.Item(r.GetValue(14) & r.GetValue(15)).Bez
+                DokBez = ""
+                If DokL.ContainsKey(r.GetValue(14) & r.GetValue(15)) Then DokBez = DokL.Item(r.GetValue(14) & r.GetValue(15)).Bez
 
-                itm = lv.Items.Add(Dok2)
+                itm = lv.Items.Add(DokBez)
                 If cbPartner.Text = "" Then itm.SubItems.Add(r.GetValue(1) & " " & r.GetValue(2) & " " & r.GetValue(7))
                 itm.SubItems.Add(r.GetValue(18))
                 If cbDatumEing.Checked Then itm.SubItems.Add(r.GetValue(19))

@@ -304,23 +304,23 @@ Partial Public Class FSuche
                     sDokArt = AlleDokArt(rd.GetValue(14) & rd.GetValue(15)).Bez
                 End If
 
-                Dim lv1 As ListViewItem = lv.Items.Add(sDokArt)
+                Dim zeile As ListViewItem = lv.Items.Add(sDokArt)
 
-                lv1.SubItems.Add(rd.GetValue(1) & " " & rd.GetValue(2) & " " & rd.GetValue(7))
-                lv1.SubItems.Add(rd.GetValue(18))
-                If cbDatumEing.Checked Then lv1.SubItems.Add(rd.GetValue(19))
-                If cbDatumZlg.Checked Then lv1.SubItems.Add(rd.GetValue(20))
-                If cbDatumErl.Checked Then lv1.SubItems.Add(rd.GetValue(21))
-                If cbNrKD.Checked Then lv1.SubItems.Add(rd.GetValue(8))
-                If cbLF.Checked Then lv1.SubItems.Add(rd.GetValue(9))
-                If cbBankkonto.Checked Then lv1.SubItems.Add(rd.GetValue(10))
-                If cbVersPol.Checked Then lv1.SubItems.Add(rd.GetValue(11))
-                If cbBeleg.Checked Then lv1.SubItems.Add(rd.GetValue(16))
-                If cbRG.Checked Then lv1.SubItems.Add(rd.GetValue(17))
-                If tbzuSuch.Text <> "" Then lv1.SubItems.Add(sTxt)
-                lv1.SubItems.Add(rd.GetValue(0))
-                lv1.SubItems.Add(rd.GetValue(12))
-                lv1.SubItems.Add(rd.GetValue(13))
+                zeile.SubItems.Add(rd.GetValue(1) & " " & rd.GetValue(2) & " " & rd.GetValue(7))
+                zeile.SubItems.Add(rd.GetValue(18))
+                If cbDatumEing.Checked Then zeile.SubItems.Add(rd.GetValue(19))
+                If cbDatumZlg.Checked Then zeile.SubItems.Add(rd.GetValue(20))
+                If cbDatumErl.Checked Then zeile.SubItems.Add(rd.GetValue(21))
+                If cbNrKD.Checked Then zeile.SubItems.Add(rd.GetValue(8))
+                If cbLF.Checked Then zeile.SubItems.Add(rd.GetValue(9))
+                If cbBankkonto.Checked Then zeile.SubItems.Add(rd.GetValue(10))
+                If cbVersPol.Checked Then zeile.SubItems.Add(rd.GetValue(11))
+                If cbBeleg.Checked Then zeile.SubItems.Add(rd.GetValue(16))
+                If cbRG.Checked Then zeile.SubItems.Add(rd.GetValue(17))
+                If tbzuSuch.Text <> "" Then zeile.SubItems.Add(sTxt)
+                zeile.SubItems.Add(rd.GetValue(0))
+                zeile.SubItems.Add(rd.GetValue(12))
+                zeile.SubItems.Add(rd.GetValue(13))
 
 
             End If
